@@ -50,7 +50,7 @@ Partial Public Class Form1
         ' The file name includes DATAMODEL, so each model keeps its own recent-files list.
         mruList.FileName = Application.UserAppDataPath() + "\mru" + DATAMODEL + ".xml"
         mruList.MaxItems = 5
-        mruList.Item("Clear Recent Items") = False
+        mruList.ShowClearRecent("Clear Recent Items") = False
         mruList.Load()
 
         ' Starts the session with a new map, as the New command does, once the tables above are

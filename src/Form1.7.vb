@@ -185,6 +185,21 @@ Partial Public Class Form1
     ''' every step succeeded.
     ''' </summary>
     Public Function writedata(ByVal formtitle As String, ByVal bank As Integer)
+        Return writeblocks(formtitle, 2047, &H800 * bank + &H2000)
+    End Function
+
+    ''' <summary>
+    ''' The write counterpart of readword: readTemp(0..31) as two blocks, then the commit at
+    ''' &amp;H2000 + offset.
+    ''' </summary>
+    Public Function writeword(ByVal formtitle As String, ByVal offset As Integer)
+        Return writeblocks(formtitle, &H1F, &H2000 + offset)
+    End Function
+
+    ''' <summary>
+    ''' Sends readTemp(0..lastbyte) in 16-byte blocks, then commits them at commitaddress.
+    ''' </summary>
+    Private Function writeblocks(ByVal formtitle As String, ByVal lastbyte As Integer, ByVal commitaddress As Integer)
         Dim byteHiTemp As Byte
         Dim byteLoTemp As Byte
         Dim readOK As Boolean = True
@@ -192,16 +207,16 @@ Partial Public Class Form1
         Application.UseWaitCursor = True
         ProgDialog.Label2.Text = formtitle & My.Resources.title_data_ing
         ProgDialog.ProgressBar1.Minimum = 0
-        ProgDialog.ProgressBar1.Maximum = 2047
+        ProgDialog.ProgressBar1.Maximum = lastbyte
         Me.AddOwnedForm(ProgDialog)
         ProgDialog.Show()
 
         commUse = True
 
         Dim ts As Integer
-        ' 128 blocks of 16 bytes at addresses 0000 to 07F0 send readTemp(0) to readTemp(2047), so
-        ' readTemp needs at least 2048 entries.
-        For framecount = 0 To 2047 Step &H10
+        ' For a bank, 128 blocks of 16 bytes at addresses 0000 to 07F0 send readTemp(0) to
+        ' readTemp(2047), so readTemp needs at least 2048 entries.
+        For framecount = 0 To lastbyte Step &H10
             ts = 0
             While commBusy And ts < 10000
                 ts += 1
@@ -216,8 +231,8 @@ Partial Public Class Form1
             End If
 
             ProgDialog.ProgressBar1.Value = framecount
-            ' The last block, 2032, shows 99%; 100% is never displayed.
-            ProgDialog.Label1.Text = Int(framecount * 100 / 2047) & "%"
+            ' The last block, 2032 of 2047, shows 99%; 100% is never displayed.
+            ProgDialog.Label1.Text = Int(framecount * 100 / lastbyte) & "%"
 
             If ProgDialog.DialogResult = Windows.Forms.DialogResult.Abort Then
                 MessageBox.Show(title & " " & My.Resources.title_data_abort, My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -295,7 +310,7 @@ Partial Public Class Form1
 
                 ' Bank 1 on socket 1 sends "w01:2800". The address fits four digits only for bank
                 ' 0 to 27; beyond that Right keeps the low four digits.
-                wDATA = "w" & socketNo.ToString("D2") & ":" & Strings.Right("000" & Hex(&H800 * bank + &H2000), 4)
+                wDATA = "w" & socketNo.ToString("D2") & ":" & Strings.Right("000" & Hex(commitaddress), 4)
 
                 dLen = Len(wDATA)
                 If write_read_comm(2) = False Then
@@ -318,6 +333,23 @@ Partial Public Class Form1
         commUse = False
         Application.UseWaitCursor = False
         Return readOK
+    End Function
+
+    ''' <summary>
+    ''' One exchange: wDATA's dLen characters out, then readlen bytes into rDATA (result in bRet,
+    ''' count in rLen). False, with no message, when the send fails or falls short.
+    ''' </summary>
+    Public Function write_read_comm(ByVal readlen As Integer) As Boolean
+        commBusy = True
+        Array.Clear(rDATA, 0, rDATA.Length)
+        bRet = WriteFile(hComm, wDATA, dLen, wLen, IntPtr.Zero)
+        If bRet = False Or wLen <> dLen Then
+            commBusy = False
+            Return False
+        End If
+        bRet = ReadFile(hComm, rDATA, readlen, rLen, IntPtr.Zero)
+        commBusy = False
+        Return True
     End Function
 
 End Class

@@ -27,6 +27,17 @@ Public Class Form9
   ''' must tell the graphs apart by sender.
   ''' </summary>
   Public Sub New()
+    ' 各グラフ (0: PictureBox1, 1: PictureBox4) の軸と marker の配列
+    t_max = New Single() {9, 15}
+    y_min = New Single() {0, 0}
+    y_max = New Single() {10, 110}
+    graph_x = New Single() {30, 30}
+    graph_y = New Single() {10, 10}
+    ReDim Marker_X(1, 15)
+    ReDim Marker_Y(1, 15)
+    ReDim Marker_Select(1, 15)
+    tooltip1 = New ToolTip()
+    Target_Index = -1
     InitializeComponent()
     AddHandler PictureBox4.MouseUp, AddressOf PictureBox_MouseUp
     AddHandler PictureBox4.MouseMove, AddressOf PictureBox_MouseMove
@@ -254,6 +265,100 @@ Public Class Form9
     End If
   End Sub
 
+
+  ''' <summary>
+  ''' Graph 0 is PictureBox1, graph 1 PictureBox4.
+  ''' </summary>
+  Private Function GraphOf(ByVal sender As Object) As Integer
+    If sender Is PictureBox1 Then Return 0
+    Return 1
+  End Function
+
+  ''' <summary>
+  ''' The value under pixel row y of a graph, whole and held to y_min..y_max.
+  ''' </summary>
+  Private Function ValueAt(ByVal sender As Object, ByVal graph_no As Integer, ByVal y As Integer) As Single
+    Dim graph_Height As Single = sender.Height - graph_y(graph_no) - 15
+    Dim v As Single = Math.Round(y_min(graph_no) + (graph_Height + graph_y(graph_no) - y) * (y_max(graph_no) - y_min(graph_no)) / graph_Height)
+    Return Math.Min(Math.Max(v, y_min(graph_no)), y_max(graph_no))
+  End Function
+
+  ''' <summary>
+  ''' Right button: the value menu for the point under the pointer. Left button on a marker: its
+  ''' drag starts (an unselected marker becomes the only selected one). Left button elsewhere: a
+  ''' selection rectangle starts.
+  ''' </summary>
+  Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Dim graph_no As Integer = GraphOf(sender)
+    Dim i As Integer
+    If e.Button = MouseButtons.Right Then
+      submenu = sender
+      clickposition = 0
+      For i = 1 To t_max(graph_no)
+        If Math.Abs(e.X - Marker_X(graph_no, i)) < Math.Abs(e.X - Marker_X(graph_no, clickposition)) Then clickposition = i
+      Next
+      ContextMenuStrip1.Show(sender, e.Location)
+    ElseIf e.Button = MouseButtons.Left Then
+      Target_Index = -1
+      For i = 0 To t_max(graph_no)
+        If Math.Abs(e.X - Marker_X(graph_no, i)) <= 4 And Math.Abs(e.Y - Marker_Y(graph_no, i)) <= 4 Then Target_Index = i
+      Next
+      If Target_Index >= 0 Then
+        If Not Marker_Select(graph_no, Target_Index) Then
+          For i = 0 To t_max(graph_no)
+            Marker_Select(graph_no, i) = (i = Target_Index)
+          Next
+        End If
+      Else
+        ptFrom = e.Location
+        ptTo = e.Location
+        On_Drag = True
+        ReverseRectangle(sender)
+      End If
+    End If
+  End Sub
+
+  ''' <summary>
+  ''' Dragging a marker moves every selected point of its graph by what the dragged one moves;
+  ''' dragging elsewhere stretches the selection rectangle.
+  ''' </summary>
+  Private Sub PictureBox_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Dim graph_no As Integer = GraphOf(sender)
+    If On_Drag Then
+      ReverseRectangle(sender)
+      ptTo = e.Location
+      ReverseRectangle(sender)
+    ElseIf Target_Index >= 0 And e.Button = MouseButtons.Left Then
+      Dim delta As Single = ValueAt(sender, graph_no, e.Y) - Form1.accelpumpdata(graph_no, Target_Index)
+      For i As Integer = 0 To t_max(graph_no)
+        If Marker_Select(graph_no, i) Then
+          Form1.accelpumpdata(graph_no, i) = Math.Min(Math.Max(Form1.accelpumpdata(graph_no, i) + delta, y_min(graph_no)), y_max(graph_no))
+        End If
+      Next
+      Form1.accelpumpSaveFlag = False
+      tooltip1.Show((Target_Index + 1) & " : " & Form1.accelpumpdata(graph_no, Target_Index), sender, e.X + 10, e.Y - 20)
+      sender.Refresh()
+    End If
+  End Sub
+
+  ''' <summary>
+  ''' Ends a drag; a selection rectangle selects exactly the markers inside it.
+  ''' </summary>
+  Private Sub PictureBox_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Dim graph_no As Integer = GraphOf(sender)
+    If On_Drag Then
+      ReverseRectangle(sender)
+      On_Drag = False
+      ptTo = e.Location
+      Dim area As Rectangle = Rectangle.FromLTRB(Math.Min(ptFrom.X, ptTo.X), Math.Min(ptFrom.Y, ptTo.Y), Math.Max(ptFrom.X, ptTo.X), Math.Max(ptFrom.Y, ptTo.Y))
+      For i As Integer = 0 To t_max(graph_no)
+        Marker_Select(graph_no, i) = area.Contains(CInt(Marker_X(graph_no, i)), CInt(Marker_Y(graph_no, i)))
+      Next
+      sender.Refresh()
+    End If
+    Target_Index = -1
+    tooltip1.Hide(sender)
+  End Sub
 
   Private Sub ReverseRectangle(ByVal sender As Object)
     '矩形再描画

@@ -2,6 +2,18 @@ Imports System.Runtime.InteropServices
 
 Module Module1
 
+    ' Win32 の定数
+    Public Const GENERIC_READ As Integer = &H80000000
+    Public Const GENERIC_WRITE As Integer = &H40000000
+    Public Const OPEN_EXISTING As Integer = 3
+    Public Const FILE_ATTRIBUTE_NORMAL As Integer = &H80
+    Public Const PURGE_TXABORT As Integer = 1
+    Public Const PURGE_RXABORT As Integer = 2
+    Public Const PURGE_TXCLEAR As Integer = 4
+    Public Const PURGE_RXCLEAR As Integer = 8
+    Public Const NOPARITY As Byte = 0
+    Public Const ONESTOPBIT As Byte = 0
+
     ' 通信関連関数宣言
     Declare Function CreateFile Lib "kernel32" Alias "CreateFileA" (ByVal lpFileName As String, ByVal dwDesiredAccess As Integer, ByVal dwShareMode As Integer, ByVal lpSecurityAttributes As IntPtr, ByVal dwCreatonDisposition As Integer, ByVal dwFlagsAndAttributes As Integer, ByVal hTemplateFile As IntPtr) As Integer
     Declare Function CloseHandle Lib "kernel32" (ByVal hComm As Integer) As Boolean

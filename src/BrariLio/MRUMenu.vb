@@ -120,7 +120,7 @@ Public Class MRUMenu
                 ' If the file is valid XML we can carry on to get the items
 
                 For Each node As XmlNode In XmlDoc.GetElementsByTagName(xmlDocNode).Item(0).ChildNodes
-                    Dim fileON As String = node.Attributes.Item("path").Value
+                    Dim fileON As String = node.Attributes.ItemOf("path").Value
                     If _storeRelativePaths = True Then
                         fileON = transformPath(fileON, False)
                     End If

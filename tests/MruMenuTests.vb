@@ -1,0 +1,31 @@
+Imports ElveRix.BrariLio
+
+Public Class MruMenuTests
+
+    Private Shared Function Paths(ByVal menu As ToolStripMenuItem) As String()
+        Return menu.DropDownItems.OfType(Of ToolStripMenuItem)().Where(Function(i) i.Tag IsNot Nothing).Select(Function(i) CStr(i.Tag)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub NewestFirstNoDoublesAndSaveReadsBack()
+        Dim file As String = IO.Path.GetTempFileName()
+        Dim menu As New ToolStripMenuItem()
+        Dim mru As New MRUMenu(menu, New Form())
+        mru.FileName = file
+        mru.Validate = False
+        mru.AddItem("a.mmm")
+        mru.AddItem("b.mmm")
+        Assert.Equal(New String() {"b.mmm", "a.mmm"}, Paths(menu))
+        mru.AddItem("a.mmm")
+        Assert.Equal(New String() {"a.mmm", "b.mmm"}, Paths(menu))
+        mru.Save()
+
+        Dim menu2 As New ToolStripMenuItem()
+        Dim mru2 As New MRUMenu(menu2, New Form())
+        mru2.FileName = file
+        mru2.Validate = False
+        mru2.Load()
+        Assert.Equal(New String() {"a.mmm", "b.mmm"}, Paths(menu2))
+    End Sub
+
+End Class
