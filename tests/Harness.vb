@@ -1,0 +1,119 @@
+Imports System.Reflection
+
+''' <summary>
+''' Runs the program's own main window (the default instance Form1, as My.Application starts it)
+''' and answers the modal windows it opens, through a Forms timer on the test thread.
+''' </summary>
+Public Module Harness
+
+    Public ReadOnly Property Main As ElveRix.Form1
+        Get
+            Return Global.ElveRix.My.MyProject.Forms.Form1
+        End Get
+    End Property
+
+    ''' <summary>The texts of the message boxes answered since the last Clear.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    ''' <summary>
+    ''' Runs work while every modal window that opens is passed to handler, which closes it; a
+    ''' window handler leaves open is answered by Answer (OK).
+    ''' </summary>
+    Public Sub WithDialogs(ByVal work As Action, Optional ByVal handler As Func(Of Form, Boolean) = Nothing)
+        Dim t As New Timer With {.Interval = 30}
+        Dim failure As Exception = Nothing
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o IsNot Nothing AndAlso o.Modal AndAlso o.Visible)
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   If handler Is Nothing OrElse Not handler(f) Then Answer(f)
+                               Catch ex As Exception
+                                   failure = ex
+                                   f.DialogResult = DialogResult.Cancel
+                               End Try
+                               t.Start()
+                           End Sub
+        t.Start()
+        Try
+            work()
+            Application.DoEvents()
+        Finally
+            t.Dispose()
+        End Try
+        If failure IsNot Nothing Then Throw New Exception("answering a dialog", failure)
+    End Sub
+
+    ''' <summary>
+    ''' The default answer: the model choice takes the first model, a message box is noted and
+    ''' answered OK.
+    ''' </summary>
+    Public Sub Answer(ByVal f As Form)
+        If TypeOf f Is ElveRix.Form14 Then
+            CType(f, ElveRix.Form14).Button1.PerformClick()
+            Return
+        End If
+        If f.GetType().Name.Contains("MessageBox") Then Messages.Add(MessageText(f))
+        f.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>The text a message box shows.</summary>
+    Public Function MessageText(ByVal f As Form) As String
+        For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+            If fi.FieldType Is GetType(String) AndAlso fi.Name.Contains("text") Then Return CStr(fi.GetValue(f))
+        Next
+        Return f.Text
+    End Function
+
+    ''' <summary>Fills a file dialog's name box with path and presses its Open/Save button.</summary>
+    Public Function FileDialogAnswer(ByVal path As String) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Dim all As List(Of Control) = AllControls(f)
+                   Dim box As ComboBox = all.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If box Is Nothing Then Return False
+                   box.Text = path
+                   all.OfType(Of Button)().First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Save")).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each child As Control In c.Controls
+            list.Add(child)
+            list.AddRange(AllControls(child))
+        Next
+        Return list
+    End Function
+
+    Private started As Boolean
+
+    ''' <summary>
+    ''' Shows the main window once (its Load asks for the model), then starts each test on a new,
+    ''' saved map of the fuel adjustment type.
+    ''' </summary>
+    Public Function Start() As ElveRix.Form1
+        If Not started Then
+            started = True
+            WithDialogs(Sub() Main.Show())
+        End If
+        WithDialogs(Sub()
+                        Main.adjtableSaveFlag = True
+                        If Main.datatype <> 0 Then Main.FuelAdjMAPToolStripMenuItem.PerformClick() Else Main.NewNToolStripMenuItem.PerformClick()
+                    End Sub)
+        Main.accelpumpSaveFlag = True
+        Messages.Clear()
+        Return Main
+    End Function
+
+    ''' <summary>Raises a mouse event on a control as the user's mouse would.</summary>
+    Public Sub Mouse(ByVal c As Control, ByVal kind As String, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod("OnMouse" & kind, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>A private field of the program's object, for a pixel position it caches.</summary>
+    Public Function Field(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+    End Function
+
+End Module
