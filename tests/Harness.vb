@@ -111,6 +111,15 @@ Public Module Harness
         GetType(Control).GetMethod("OnMouse" & kind, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>A left click on a row header (col -1) or a column header (row -1) of the map table.</summary>
+    Public Sub HeaderClick(ByVal col As Integer, ByVal row As Integer)
+        Dim dgv As DataGridView = Main.adjtableform.DataGridViewUserControl1
+        Dim args As New DataGridViewCellMouseEventArgs(col, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        ' Mono's grid looks up the cell before it raises CellMouseClick, which fails for a header, so
+        ' the table's own handler is called as the event would call it.
+        Main.adjtableform.GetType().GetMethod("DataGridViewUserControl1_CellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.adjtableform, New Object() {dgv, args})
+    End Sub
+
     ''' <summary>A private field of the program's object, for a pixel position it caches.</summary>
     Public Function Field(ByVal o As Object, ByVal name As String) As Object
         Return o.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
