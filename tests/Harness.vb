@@ -20,29 +20,42 @@ Public Module Harness
     ''' window handler leaves open is answered by Answer (OK).
     ''' </summary>
     Public Sub WithDialogs(ByVal work As Action, Optional ByVal handler As Func(Of Form, Boolean) = Nothing)
-        Dim t As New Timer With {.Interval = 30}
-        Dim failure As Exception = Nothing
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o IsNot Nothing AndAlso o.Modal AndAlso o.Visible)
-                               If f Is Nothing Then Return
-                               t.Stop()
-                               Try
-                                   If handler Is Nothing OrElse Not handler(f) Then Answer(f)
-                               Catch ex As Exception
-                                   failure = ex
-                                   f.DialogResult = DialogResult.Cancel
-                               End Try
-                               t.Start()
-                           End Sub
-        t.Start()
+        Dim failures As New List(Of Exception)
+        Dim t As Timer = Answering(handler, New HashSet(Of Form), failures)
         Try
             work()
             Application.DoEvents()
         Finally
             t.Dispose()
         End Try
-        If failure IsNot Nothing Then Throw New Exception("answering a dialog", failure)
+        If failures.Count > 0 Then Throw New Exception("answering a dialog", failures(0))
     End Sub
+
+    ''' <summary>
+    ''' A timer that answers the newest modal window not in busy. A Forms timer does not tick
+    ''' again while its Tick runs, so each answer runs with a timer of its own beside it for the
+    ''' windows it opens in turn (a message box).
+    ''' </summary>
+    Private Function Answering(ByVal handler As Func(Of Form, Boolean), ByVal busy As HashSet(Of Form), ByVal failures As List(Of Exception)) As Timer
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o IsNot Nothing AndAlso o.Modal AndAlso o.Visible AndAlso Not busy.Contains(o))
+                               If f Is Nothing Then Return
+                               busy.Add(f)
+                               Dim inner As Timer = Answering(handler, busy, failures)
+                               Try
+                                   If handler Is Nothing OrElse Not handler(f) Then Answer(f)
+                               Catch ex As Exception
+                                   failures.Add(ex)
+                                   f.DialogResult = DialogResult.Cancel
+                               Finally
+                                   inner.Dispose()
+                                   busy.Remove(f)
+                               End Try
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 
     ''' <summary>
     ''' The default answer: the model choice takes the first model, a message box is noted and
@@ -123,6 +136,64 @@ Public Module Harness
     ''' <summary>A private field of the program's object, for a pixel position it caches.</summary>
     Public Function Field(ByVal o As Object, ByVal name As String) As Object
         Return o.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+    End Function
+
+    ''' <summary>
+    ''' The unit stand-in (stubs/ecu) on its own ports folder, which COMPORTS names for the
+    ''' program's port search and port opening; Dispose stops it.
+    ''' </summary>
+    Public Class Unit
+        Implements IDisposable
+
+        Public ReadOnly Process As Process
+
+        Public Sub New(ByVal ParamArray args As String())
+            Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+            Environment.SetEnvironmentVariable("COMPORTS", folder)
+            Dim exe As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Unit).Assembly.Location), "EcuStandIn.exe")
+            Dim info As New ProcessStartInfo("mono", """" & exe & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")))
+            info.UseShellExecute = False
+            info.RedirectStandardInput = True
+            info.RedirectStandardOutput = True
+            Process = Process.Start(info)
+            ' The stand-in says where it is once its link stands.
+            Process.StandardOutput.ReadLine()
+        End Sub
+
+        ''' <summary>A line on the stand-in's standard input ("rpm N", "tps N").</summary>
+        Public Sub Send(ByVal line As String)
+            Process.StandardInput.WriteLine(line)
+            Process.StandardInput.Flush()
+            Threading.Thread.Sleep(100)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not Process.HasExited Then Process.Kill()
+            Process.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' ECU &gt; Connect, choosing port com after a new port search; a failed attempt's message is
+    ''' answered and the connect window closed. True when the program is connected.
+    ''' </summary>
+    Public Function Connect(ByVal com As String) As Boolean
+        Dim tried As Boolean = False
+        WithDialogs(Sub() Main.ConnectToolStripMenuItem.PerformClick(),
+                    Function(d)
+                        Dim c As ElveRix.Form4 = TryCast(d, ElveRix.Form4)
+                        If c Is Nothing Then Return False
+                        If tried Then
+                            c.Close()
+                            Return True
+                        End If
+                        tried = True
+                        c.Button1.PerformClick()
+                        c.ComboBox1.SelectedItem = c.ComboBox1.Items.Cast(Of String)().First(Function(s) s.EndsWith("(" & com & ")"))
+                        c.ConnectButton.PerformClick()
+                        Return True
+                    End Function)
+        Return Main.ConnectToolStripMenuItem.Checked
     End Function
 
 End Module
