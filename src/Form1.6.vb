@@ -162,12 +162,8 @@ Partial Public Class Form1
         For i = 0 To 20
             For j = 0 To SPDCOLUM
                 errdata = readTemp(((i * 32) + j) * 2 + 0) * 256 + readTemp(((i * 32) + j) * 2 + 1)
-                If datatype = 0 AndAlso errdata >= 32768 Then errdata -= 65536
-                If datatype = 0 Or datatype = 1 Then
-                    errdata /= 2
-                Else
-                    errdata /= 10
-                End If
+                If Value_Min(datatype) < 0 AndAlso errdata >= 32768 Then errdata -= 65536
+                errdata /= Value_div(datatype)
 
                 If errdata > Value_Max(datatype) Or errdata < Value_Min(datatype) Then
                     msg = My.Resources.comm_failure_num & vbLf
@@ -219,8 +215,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' This is the inverse of ByteToString: each pair of string bytes is swapped into a word.
-    ''' Example: "ABC" writes B, A, then 0, C. The string is cut at max UTF-8 bytes. Bytes past its
-    ''' end keep what readTemp already held, and an empty string writes nothing.
+    ''' Example: "ABC" writes B, A, then 0, C. The string is cut at max UTF-8 bytes, and the rest of
+    ''' the max-byte field is zeros, which ByteToString's callers trim.
     ''' </summary>
     Public Sub StringToByte(ByVal startaddress As Integer, _
                             ByVal str As String, _
@@ -233,6 +229,7 @@ Partial Public Class Form1
 
         len = buffer2.Length
         If len > max Then len = max
+        Array.Clear(readTemp, startaddress, max)
         For i = 0 To (len - 1) / 2
             If (i * 2 + 1) >= len Then
                 readTemp(CInt(startaddress + i * 2)) = CByte(0)
@@ -290,6 +287,44 @@ Partial Public Class Form1
                         MessageBoxButtons.OK, _
                         MessageBoxIcon.Information)
     End Sub
+
+    ''' <summary>
+    ''' 状態の定期取得 (接続時に Form4 が有効にする)。他の通信中は飛ばす。
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If commUse Or commBusy Then Exit Sub
+        commOK = readstatus()
+        If commOK Then
+            nowstatus = Convert.ToInt32(status_split(0), 16)
+            nowrpm = Convert.ToInt32(status_split(1), 16)
+            nowtps = Convert.ToInt32(status_split(2), 16)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 通信テスト：状態を一度読み、その結果を表示する。
+    ''' </summary>
+    Private Sub TestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestToolStripMenuItem.Click
+        If ConnectToolStripMenuItem.Checked = False Then
+            ConnectToolStripMenuItem_Click(sender, e)
+            If ConnectToolStripMenuItem.Checked = False Then Exit Sub
+        End If
+
+        If readstatus() Then
+            MessageBox.Show(My.Resources.data_read_complete & vbLf & String.Join(" ", status_split).Trim(), My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show(My.Resources.comm_err, My.Resources.messagebox_error, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 接続時に送るパスワードを設定する。空欄かキャンセルなら変えない。
+    ''' </summary>
+    Private Sub PasswordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordToolStripMenuItem.Click
+        Dim answer As String = InputBox(My.Resources.form_password_text, My.Resources.form_password_title)
+        If answer <> "" Then password = answer.PadRight(16)
+    End Sub
+
 
     Private Sub TPSSettingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TPSSettingToolStripMenuItem.Click
         If ConnectToolStripMenuItem.Checked = False Then

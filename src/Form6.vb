@@ -170,13 +170,13 @@ Public Class Form6
         PictureBox1.Refresh()
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         tps_high = tps_high + 1
         If (tps_high > 4095) Then tps_high = 4095
         PictureBox1.Refresh()
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         tps_high = tps_high - 1
         If (tps_high <= 2047) Then tps_high = 2047
         ' Keeps the open point strictly above the closed point.

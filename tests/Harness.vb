@@ -102,14 +102,15 @@ Public Module Harness
     Private started As Boolean
 
     ''' <summary>
-    ''' Shows the main window once (its Load asks for the model), then starts each test on a new,
-    ''' saved map of the fuel adjustment type.
+    ''' Shows the main window once (its Load asks for the model), then starts each test
+    ''' disconnected, on a new, saved map of the fuel adjustment type.
     ''' </summary>
     Public Function Start() As ElveRix.Form1
         If Not started Then
             started = True
             WithDialogs(Sub() Main.Show())
         End If
+        If Main.ConnectToolStripMenuItem.Checked Then Main.DisconnectToolStripMenuItem.PerformClick()
         WithDialogs(Sub()
                         Main.adjtableSaveFlag = True
                         If Main.datatype <> 0 Then Main.FuelAdjMAPToolStripMenuItem.PerformClick() Else Main.NewNToolStripMenuItem.PerformClick()
