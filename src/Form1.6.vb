@@ -325,7 +325,6 @@ Partial Public Class Form1
         If answer <> "" Then password = answer.PadRight(16)
     End Sub
 
-
     Private Sub TPSSettingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TPSSettingToolStripMenuItem.Click
         If ConnectToolStripMenuItem.Checked = False Then
             ConnectToolStripMenuItem_Click(sender, e)
