@@ -65,6 +65,12 @@ Public Class Form2
         Form1.MagnificationsToolStripDropDownButton.Enabled = True
     End Sub
 
+    ' Mono's Select on an MDI child raises no Activated, which Form1 relies on to enable the tools.
+    Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
+        MyBase.Select(directed, forward)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then OnActivated(EventArgs.Empty)
+    End Sub
+
     Private Sub Form2_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Form1.EditEToolStripMenuItem.Enabled = False
         Form1.CopyToolStripButton.Enabled = False
@@ -998,6 +1004,9 @@ Public Class Form2
                 DataGridViewUserControl1(ptr_c, ptr_r).Style.BackColor = Color.White
 
                 DataGridViewUserControl1.ResumeLayout()
+                ' Mono repaints no cell whose Style.BackColor alone changes.
+                DataGridViewUserControl1.InvalidateCell(r_old, t_old)
+                DataGridViewUserControl1.InvalidateCell(ptr_c, ptr_r)
 
                 r_old = ptr_c
                 t_old = ptr_r
@@ -1006,6 +1015,7 @@ Public Class Form2
             ' Without a connection, the saved color is put back on every tick, so no white marker
             ' is left showing.
             If cell_color_flag Then
+                If DataGridViewUserControl1(r_old, t_old).Style.BackColor <> cell_color Then DataGridViewUserControl1.InvalidateCell(r_old, t_old)
                 DataGridViewUserControl1(r_old, t_old).Style.BackColor = cell_color
             Else
                 cell_color = DataGridViewUserControl1(r_old, t_old).Style.BackColor

@@ -248,6 +248,13 @@ Public Class Form9
     Next
   End Sub
 
+  ' Mono's Refresh does not reach the graphs inside SplitContainer1's panels.
+  Public Overrides Sub Refresh()
+    PictureBox1.Invalidate()
+    PictureBox4.Invalidate()
+    MyBase.Refresh()
+  End Sub
+
   Private Sub Form9_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
     PictureBox1.Refresh()
     PictureBox4.Refresh()

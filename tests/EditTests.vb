@@ -55,6 +55,21 @@ Public Class EditTests
         AssertCells(10, 2499)
         f.RedoRToolStripMenuItem.PerformClick()
         AssertCells(11, 2500)
+
+        ' Typed values are undone one at a time, the last first.
+        TypeInto(0, 0, "111")
+        TypeInto(1, 0, "222")
+        f.UndoUToolStripMenuItem.PerformClick()
+        AssertCells(111, 2500)
+        f.UndoUToolStripMenuItem.PerformClick()
+        AssertCells(11, 2500)
+
+        ' A new map has nothing to undo.
+        Start()
+        Assert.False(f.UndoUToolStripMenuItem.Enabled)
+        Assert.False(f.RedoRToolStripMenuItem.Enabled)
+        Assert.False(f.adjtableform.UndoToolStripMenuItem.Enabled)
+        Assert.False(f.adjtableform.RedoToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>
@@ -82,12 +97,16 @@ Public Class EditTests
         f.adjtableform.InsertLineToolStripMenuItem.PerformClick()
         Assert.Equal(0.0F, CSng(Grid()(4, 3).Value))
         Assert.Equal(9.0F, CSng(Grid()(4, 4).Value))
-        HeaderClick(-1, 3)
+        HeaderClick(-1, 3, MouseButtons.Right)
+        Assert.True(f.adjtableform.ContextMenuStrip3.Visible)
         f.adjtableform.DeleteLineToolStripMenuItem.PerformClick()
+        f.adjtableform.ContextMenuStrip3.Close()
         Assert.Equal(9.0F, CSng(Grid()(4, 3).Value))
 
-        HeaderClick(4, -1)
+        HeaderClick(4, -1, MouseButtons.Right)
+        Assert.True(f.adjtableform.ContextMenuStrip2.Visible)
         f.adjtableform.InsertColumnToolStripMenuItem.PerformClick()
+        f.adjtableform.ContextMenuStrip2.Close()
         Assert.Equal(0.0F, CSng(Grid()(4, 3).Value))
         Assert.Equal(9.0F, CSng(Grid()(5, 3).Value))
         HeaderClick(4, -1)

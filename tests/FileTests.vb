@@ -16,6 +16,7 @@ Public Class FileTests
         Grid()(28, 20).Value = -2500
         f.title = "my title, with comma"
         f.comment = "a comment"
+        f.newdate = "2020/01/02 03:04:05"
         Dim path As String = TempPath(".mmm")
         WithDialogs(Sub() f.SaveAsAToolStripMenuItem.PerformClick(), FileDialogAnswer(path))
         Assert.True(IO.File.Exists(path))
@@ -29,6 +30,7 @@ Public Class FileTests
         Assert.Equal(0.0F, CSng(Grid()(4, 5).Value))
         Assert.Equal("my title, with comma", f.title)
         Assert.Equal("a comment", f.comment)
+        Assert.Equal("2020/01/02 03:04:05", f.newdate)
 
         ' The recent-files list reopens it too.
         Start()
@@ -37,6 +39,14 @@ Public Class FileTests
         WithDialogs(Sub() recent.PerformClick())
         Assert.Equal(4, f.datatype)
         Assert.Equal(12.5F, CSng(Grid()(3, 5).Value))
+    End Sub
+
+    <Fact>
+    Public Sub CloseShutsTheTableAndItsOwnItem()
+        Dim f As ElveRix.Form1 = Start()
+        WithDialogs(Sub() f.CloseCToolStripMenuItem.PerformClick())
+        Assert.Null(f.adjtableform)
+        Assert.False(f.CloseCToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>
@@ -69,11 +79,16 @@ Public Class FileTests
             Dim path As String = TempPath(".mmp")
             WithDialogs(Sub() menu.SaveAsButton.PerformClick(), FileDialogAnswer(path))
 
+            ' The window shows what New and Open bring.
+            pump.PictureBox1.Refresh()
+            Assert.True(pump.RadioButton1.Checked)
             WithDialogs(Sub() menu.NewButton.PerformClick())
             Assert.False(f.accelpumpSwitch)
             Assert.Equal(0.0F, f.accelpumpdata(1, 15))
+            Assert.True(pump.RadioButton2.Checked)
             WithDialogs(Sub() menu.OpenButton.PerformClick(), FileDialogAnswer(path))
             Assert.True(f.accelpumpSwitch)
+            Assert.True(pump.RadioButton1.Checked)
             Assert.Equal(7.0F, f.accelpumpdata(0, 9))
             Assert.Equal(99.0F, f.accelpumpdata(1, 15))
         Finally

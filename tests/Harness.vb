@@ -125,13 +125,25 @@ Public Module Harness
         GetType(Control).GetMethod("OnMouse" & kind, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
-    ''' <summary>A left click on a row header (col -1) or a column header (row -1) of the map table.</summary>
-    Public Sub HeaderClick(ByVal col As Integer, ByVal row As Integer)
+    ''' <summary>
+    ''' A click on a row header (col -1), a column header (row -1) or the top-left header of the
+    ''' map table, as the mouse gives it to the grid.
+    ''' </summary>
+    Public Sub HeaderClick(ByVal col As Integer, ByVal row As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left)
         Dim dgv As DataGridView = Main.adjtableform.DataGridViewUserControl1
-        Dim args As New DataGridViewCellMouseEventArgs(col, row, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
-        ' Mono's grid looks up the cell before it raises CellMouseClick, which fails for a header, so
-        ' the table's own handler is called as the event would call it.
-        Main.adjtableform.GetType().GetMethod("DataGridViewUserControl1_CellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.adjtableform, New Object() {dgv, args})
+        Dim r As Rectangle = dgv.GetCellDisplayRectangle(col, row, False)
+        For Each kind As String In {"Down", "Up", "Click"}
+            Mouse(dgv, kind, button, r.X + r.Width \ 2, r.Y + r.Height \ 2)
+        Next
+    End Sub
+
+    ''' <summary>Types text into a cell of the map table and commits it, as Enter does.</summary>
+    Public Sub TypeInto(ByVal col As Integer, ByVal row As Integer, ByVal text As String)
+        Dim dgv As DataGridView = Main.adjtableform.DataGridViewUserControl1
+        dgv.CurrentCell = dgv(col, row)
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = text
+        dgv.EndEdit()
     End Sub
 
     ''' <summary>A private field of the program's object, for a pixel position it caches.</summary>

@@ -156,17 +156,30 @@ Public Class UnitJobTests
             Assert.True(f.commOK)
             Assert.Equal(5000, f.nowrpm)
             Assert.Equal(500, f.nowtps)
+            ' The table's white marker leaves 5000 rpm / 50 % for 7250 rpm / 100 %, both cells drawn anew.
+            Dim painted As New List(Of Point)
+            AddHandler Grid().CellPainting, Sub(s, e) painted.Add(New Point(e.ColumnIndex, e.RowIndex))
             unit.Send("rpm 7250")
             unit.Send("tps 3000")
             Wait(400)
             Assert.Equal(7250, f.nowrpm)
             Assert.Equal(1000, f.nowtps)
             Assert.Equal(&H100, f.nowstatus And &H180)
+            Assert.Equal(Color.White, Grid()(14, 0).Style.BackColor)
+            Assert.Contains(New Point(14, 0), painted)
+            Assert.Contains(New Point(10, 10), painted)
 
             WithDialogs(Sub() f.TestToolStripMenuItem.PerformClick())
             Assert.Single(Messages)
             Assert.StartsWith(Global.ElveRix.My.Resources.data_read_complete, Messages(0))
             Assert.Contains("1C52", Messages(0))
+
+            ' Disconnected, the marker cell gets its colour back on screen.
+            painted.Clear()
+            f.DisconnectToolStripMenuItem.PerformClick()
+            Wait(400)
+            Assert.NotEqual(Color.White, Grid()(14, 0).Style.BackColor)
+            Assert.Contains(New Point(14, 0), painted)
         End Using
     End Sub
 
