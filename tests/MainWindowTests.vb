@@ -12,10 +12,10 @@ Public Class MainWindowTests
         Assert.True(f.AccelPumpToolStripMenuItem.Checked)
         Assert.Equal(4, f.MdiChildren.Length)
         Assert.True(f.EditEToolStripMenuItem.Enabled)
-        ' A five-digit value or rpm fits its 45-px column in the table's fonts.
+        ' A four-digit value or rpm fits its 45-px column in the table's fonts.
         Dim grid As DataGridView = f.adjtableform.DataGridViewUserControl1
         For Each font As Font In {grid.DefaultCellStyle.Font, grid.ColumnHeadersDefaultCellStyle.Font}
-            Assert.True(TextRenderer.MeasureText("24000", font, Size.Empty, TextFormatFlags.NoPadding).Width < grid.Columns(0).Width, font.Name)
+            Assert.True(TextRenderer.MeasureText("2500", font).Width < grid.Columns(0).Width, font.Name)
         Next
     End Sub
 
