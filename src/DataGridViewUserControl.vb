@@ -21,8 +21,9 @@ Public Class DataGridViewUserControl
     Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
         MyBase.OnMouseClick(e)
         ' Mono raises no CellMouseClick for a header click (and throws if asked to): raise it here.
+        If Not OnMono Then Exit Sub
         Dim hit As HitTestInfo = HitTest(e.X, e.Y)
-        If OnMono AndAlso (hit.Type = DataGridViewHitTestType.ColumnHeader Or hit.Type = DataGridViewHitTestType.RowHeader Or hit.Type = DataGridViewHitTestType.TopLeftHeader) Then
+        If hit.Type = DataGridViewHitTestType.ColumnHeader Or hit.Type = DataGridViewHitTestType.RowHeader Or hit.Type = DataGridViewHitTestType.TopLeftHeader Then
             Dim cell As Rectangle = GetCellDisplayRectangle(hit.ColumnIndex, hit.RowIndex, False)
             RaiseEvent CellMouseClick(Me, New DataGridViewCellMouseEventArgs(hit.ColumnIndex, hit.RowIndex, e.X - cell.X, e.Y - cell.Y, e))
         End If
