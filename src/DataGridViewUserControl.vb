@@ -31,9 +31,9 @@ Public Class DataGridViewUserControl
 
     Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
         MyBase.OnCellValidating(e)
-        ' Mono never raises CellParsing: raise it once a typed value has passed validation, before
-        ' the grid stores it.
-        If OnMono AndAlso Not e.Cancel AndAlso IsCurrentCellInEditMode Then
+        ' Mono never raises CellParsing (nor marks the cell dirty): raise it once a changed value has
+        ' passed validation, before the grid stores it.
+        If OnMono AndAlso Not e.Cancel AndAlso IsCurrentCellInEditMode AndAlso CType(EditingControl, IDataGridViewEditingControl).EditingControlValueChanged Then
             OnCellParsing(New DataGridViewCellParsingEventArgs(e.RowIndex, e.ColumnIndex, e.FormattedValue, Columns(e.ColumnIndex).ValueType, CurrentCell.InheritedStyle))
         End If
     End Sub

@@ -49,6 +49,8 @@ Public Class Form2
 
         ' The marker timer stops only once the close is certain to go ahead.
         Timer1.Enabled = False
+        ' Mono raises no Deactivate for a closing MDI child that holds the focus.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then OnDeactivate(EventArgs.Empty)
 
     End Sub
 
@@ -65,10 +67,14 @@ Public Class Form2
         Form1.MagnificationsToolStripDropDownButton.Enabled = True
     End Sub
 
-    ' Mono's Select on an MDI child raises no Activated, which Form1 relies on to enable the tools.
+    ' Mono's Select activates no MDI child; Activate does once Form1 shows, not always raising Activated.
     Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
-        MyBase.Select(directed, forward)
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then OnActivated(EventArgs.Empty)
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            MyBase.Select(directed, forward)
+        Else
+            OnActivated(EventArgs.Empty)
+            BeginInvoke(New MethodInvoker(AddressOf Activate))
+        End If
     End Sub
 
     Private Sub Form2_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
@@ -1144,6 +1150,9 @@ Public Class Form2
             Form1.RedoRToolStripMenuItem.Enabled = False
             Me.RedoToolStripMenuItem.Enabled = False
         End If
+        ' After a redo there is always a step to undo.
+        Form1.UndoUToolStripMenuItem.Enabled = True
+        Me.UndoToolStripMenuItem.Enabled = True
 
     End Sub
 

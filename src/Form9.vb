@@ -255,6 +255,12 @@ Public Class Form9
     MyBase.Refresh()
   End Sub
 
+  ' Mono repaints no MDI child's caption when its Text changes; setting its border style does.
+  Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
+    MyBase.OnTextChanged(e)
+    If IsHandleCreated AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then FormBorderStyle = FormBorderStyle
+  End Sub
+
   Private Sub Form9_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
     PictureBox1.Refresh()
     PictureBox4.Refresh()

@@ -55,6 +55,7 @@ Public Class EditTests
         AssertCells(10, 2499)
         f.RedoRToolStripMenuItem.PerformClick()
         AssertCells(11, 2500)
+        Assert.True(f.UndoUToolStripMenuItem.Enabled)
 
         ' Typed values are undone one at a time, the last first.
         TypeInto(0, 0, "111")
@@ -64,8 +65,9 @@ Public Class EditTests
         f.UndoUToolStripMenuItem.PerformClick()
         AssertCells(11, 2500)
 
-        ' A new map has nothing to undo.
+        ' A new map has nothing to undo, nor has a cell committed unchanged.
         Start()
+        TypeInto(0, 0, Nothing)
         Assert.False(f.UndoUToolStripMenuItem.Enabled)
         Assert.False(f.RedoRToolStripMenuItem.Enabled)
         Assert.False(f.adjtableform.UndoToolStripMenuItem.Enabled)

@@ -22,7 +22,9 @@ Public Class FileTests
         Assert.True(IO.File.Exists(path))
 
         Start()
+        TypeInto(0, 0, "444")
         WithDialogs(Sub() f.OpenOToolStripMenuItem.PerformClick(), FileDialogAnswer(path))
+        Assert.False(f.UndoUToolStripMenuItem.Enabled)
         Assert.Equal(4, f.datatype)
         Assert.True(f.MAP1ToolStripMenuItem.Checked)
         Assert.Equal(12.5F, CSng(Grid()(3, 5).Value))
@@ -47,6 +49,8 @@ Public Class FileTests
         WithDialogs(Sub() f.CloseCToolStripMenuItem.PerformClick())
         Assert.Null(f.adjtableform)
         Assert.False(f.CloseCToolStripMenuItem.Enabled)
+        Assert.False(f.EditEToolStripMenuItem.Enabled)
+        Assert.False(f.CopyToolStripButton.Enabled)
     End Sub
 
     <Fact>

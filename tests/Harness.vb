@@ -137,12 +137,15 @@ Public Module Harness
         Next
     End Sub
 
-    ''' <summary>Types text into a cell of the map table and commits it, as Enter does.</summary>
+    ''' <summary>
+    ''' Types text into a cell of the map table (none: leaves it as it is) and commits it, as
+    ''' Enter does.
+    ''' </summary>
     Public Sub TypeInto(ByVal col As Integer, ByVal row As Integer, ByVal text As String)
         Dim dgv As DataGridView = Main.adjtableform.DataGridViewUserControl1
         dgv.CurrentCell = dgv(col, row)
         dgv.BeginEdit(True)
-        dgv.EditingControl.Text = text
+        If text IsNot Nothing Then dgv.EditingControl.Text = text
         dgv.EndEdit()
     End Sub
 
