@@ -28,4 +28,22 @@ Public Class MruMenuTests
         Assert.Equal(New String() {"a.mmm", "b.mmm"}, Paths(menu2))
     End Sub
 
+    <Fact>
+    Public Sub SaveStoresAPathUnderTheProgramRelativelyAndReportsALockedFile()
+        Dim file As String = IO.Path.GetTempFileName()
+        Dim mru As New MRUMenu(New ToolStripMenuItem(), New Form())
+        mru.FileName = file
+        mru.StoreRelativePaths = True
+        mru.AddItem(Global.ElveRix.My.MyProject.Application.Info.DirectoryPath & "\maps\a.mmm")
+        mru.Save()
+        Assert.Contains("maps\a.mmm""", IO.File.ReadAllText(file))
+
+        Dim errors As New List(Of MRUMenu.MruException.MruErrorType)
+        AddHandler mru.MruError, Sub(ex) errors.Add(ex.ErrorType)
+        Using IO.File.Open(file, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            mru.Save()
+        End Using
+        Assert.Equal(MRUMenu.MruException.MruErrorType.NoSave, Assert.Single(errors))
+    End Sub
+
 End Class

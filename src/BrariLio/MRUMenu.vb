@@ -181,10 +181,10 @@ Public Class MRUMenu
             XmlDoc.AppendChild(xmlNode)
             Try
                 XmlDoc.Save(FileName)
-            Catch ex As Xml.XmlException
+            Catch ex As Exception When TypeOf ex Is Xml.XmlException OrElse TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 Dim xEx As MruException
                 xEx.ErrorType = MruException.MruErrorType.NoSave
-                xEx.innerException = ex.Message & vbCr & ex.InnerException.ToString
+                xEx.innerException = ex.Message & vbCr & ex.InnerException?.ToString
                 xEx.message = "Unable to save the MRU list to file"
 
                 RaiseEvent MruError(xEx)
@@ -208,6 +208,8 @@ Public Class MRUMenu
     Public Sub showFullList()
         _frm = New Form
         _listbox = New ListBox
+        _btnClear = New Button
+        _btnOpen = New Button
 
         _frm.Height = 300
         _frm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
@@ -247,10 +249,11 @@ Public Class MRUMenu
         dt.Columns.Add("Name")
         dt.Columns.Add("Path")
         Dim maxWidth As Integer = 0
+        Dim gr As Graphics = _frm.CreateGraphics
         For Each item As MruItem In _MruList
             Dim pos As Integer = _MruList.IndexOf(item) + 1
             Dim txt As String = pos.ToString & "  " & item.Name
-            Dim newWidth As Integer = _frm.CreateGraphics.MeasureString(txt, _listbox.Font).Width
+            Dim newWidth As Integer = gr.MeasureString(txt, _listbox.Font).Width
 
             If newWidth > maxWidth Then maxWidth = newWidth
             Dim dr As DataRow = dt.NewRow
@@ -258,6 +261,7 @@ Public Class MRUMenu
             dr("Path") = item.FilePath
             dt.Rows.Add(dr)
         Next
+        gr.Dispose()
 
         ' Rows carry both the display text and the full path, so SelectedValue yields the path.
         _listbox.DataSource = dt
@@ -270,6 +274,8 @@ Public Class MRUMenu
         _btnOpen.Left = _frm.Width - _btnOpen.Width - 25
         _frm.MinimumSize = New Drawing.Size(_frm.Width, _frm.Height)
         _frm.ShowDialog(_owner)
+        ' A form shown with ShowDialog is not disposed when it closes; its list and buttons go with it.
+        _frm.Dispose()
 
     End Sub
 
@@ -280,11 +286,12 @@ Public Class MRUMenu
         If Relative = True Then
             Dim cur() As String = filePath.Split("\")
             Dim exe() As String = currDir.Split("\")
-            ' A file on a different drive root than the program folder has no relative form, so an
-            ' empty string is returned.
-            If cur(0) <> exe(0) Then Return retVal
+            ' A file on a different drive root than the program folder has no relative form, so its
+            ' full path is kept.
+            If cur(0) <> exe(0) Then Return filePath
             Dim i As Integer
-            For i = 1 To Math.Max(cur.Length, exe.Length) - 1
+            ' The common part ends at the program folder's parent at most, and before the file name.
+            For i = 1 To Math.Min(cur.Length, exe.Length) - 2
                 If cur(i) <> exe(i) Then Exit For
             Next
             For j As Integer = 1 To exe.Length - (i + 1)
@@ -295,7 +302,7 @@ Public Class MRUMenu
             ' rebuilds C:\App\data\a.map from C:\App\bin\..\data\a.map.
             retVal &= String.Join("\", cur, i, cur.Length - i)
         Else
-            retVal = IO.Path.GetFullPath(IO.Path.Combine(currDir, "..\" & filePath))
+            retVal = IO.Path.GetFullPath(IO.Path.Combine(currDir, "..", filePath))
         End If
 
         Return retVal
@@ -422,6 +429,8 @@ Public Class MRUMenu
 
     Private Sub _btnClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnClear.Click
         Clear()
+        ' A cleared list leaves nothing to show or open.
+        If _MruList.Count = 0 Then _frm.Close()
     End Sub
 
     Private Sub _btnOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnOpen.Click
