@@ -130,7 +130,10 @@ Partial Public Class Form1
         If adjtableform IsNot Nothing And adjtableSaveFlag = False Then
 
             Dim resp1 As DialogResult = MessageBox.Show(My.Resources.nosaveopen_message, My.Resources.messagebox_warning, MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-            If resp1 = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            If resp1 = Windows.Forms.DialogResult.Cancel Then
+                fd.Dispose()
+                Exit Sub
+            End If
         End If
         fd.Title = My.Resources.openfileform_title
 
@@ -162,6 +165,7 @@ Partial Public Class Form1
                 SaveToolStripButton.Enabled = True
             End If
         End If
+        fd.Dispose()
     End Sub
 
 End Class

@@ -133,7 +133,7 @@ Partial Public Class Form1
                     If errdata < 0 Then errdata = 65536 + errdata
                 Else
                     If errdata > 65535 Then errdata = 65535
-                    If errdata < 0 Then errdata = 60
+                    If errdata < 0 Then errdata = 0
                 End If
                 ' The high byte goes first, the same layout the read loops decode.
                 readTemp(((i * 32) + j) * 2 + 0) = CByte(errdata \ 256)
@@ -377,7 +377,7 @@ Partial Public Class Form1
             ProgDialog.Label1.Text = CStr(Int(i * 100 / 2047)) & "%"
             ' An abort is only noticed between 32-byte blocks.
             If ProgDialog.DialogResult = DialogResult.Abort Then
-                MessageBox.Show(title & " " & My.Resources.title_data_abort, _
+                MessageBox.Show(formtitle & " " & My.Resources.title_data_abort, _
                                 My.Resources.messagebox_infomation, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
@@ -492,6 +492,7 @@ Partial Public Class Form1
                     Exit For
                 End If
             Next int0
+            If ret = False Then Exit For
 
             ' Bytes 6 to 69 carry 32 data bytes as 64 hex digits, in upper or lower case. Digit
             ' pair k lands at readTemp(i + k), so after all 64 blocks readTemp holds bytes 0 to
@@ -523,6 +524,7 @@ Partial Public Class Form1
                 End If
                 If ret = False Then Exit For
             Next int0
+            If ret = False Then Exit For
         Next i
 
         ProgDialog.Close()

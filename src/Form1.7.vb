@@ -26,7 +26,7 @@ Partial Public Class Form1
             ' Abort is checked once per block, before its exchange, so it takes effect only
             ' between blocks.
             If ProgDialog.DialogResult = Windows.Forms.DialogResult.Abort Then
-                MessageBox.Show(title & " " & My.Resources.title_data_abort, My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(formtitle & " " & My.Resources.title_data_abort, My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 readOK = False
                 Exit For
             End If
@@ -235,7 +235,7 @@ Partial Public Class Form1
             ProgDialog.Label1.Text = Int(framecount * 100 / lastbyte) & "%"
 
             If ProgDialog.DialogResult = Windows.Forms.DialogResult.Abort Then
-                MessageBox.Show(title & " " & My.Resources.title_data_abort, My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(formtitle & " " & My.Resources.title_data_abort, My.Resources.messagebox_infomation, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 readOK = False
                 Exit For
             End If
@@ -273,9 +273,8 @@ Partial Public Class Form1
                 Exit For
             End If
 
-            ' Only the first eight of the sixteen bytes sent are compared with the echo, at reply
-            ' positions 6 to 21.
-            For bankcount = 0 To &H7
+            ' All sixteen bytes sent are compared with the echo, at reply positions 6 to 37.
+            For bankcount = 0 To &HF
                 byteHiTemp = rDATA(bankcount * 2 + 6)
                 byteLoTemp = rDATA(bankcount * 2 + 7)
 

@@ -150,7 +150,10 @@ Partial Public Class Form1
             '接続されなければ終了
             ConnectToolStripMenuItem_Click(sender, e)
             ' Checked stays False if connecting failed.
-            If ConnectToolStripMenuItem.Checked = False Then Exit Sub
+            If ConnectToolStripMenuItem.Checked = False Then
+                f.Dispose()
+                Exit Sub
+            End If
         End If
 
         f.ShowDialog()

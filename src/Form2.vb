@@ -461,9 +461,9 @@ Public Class Form2
             e.Cancel = True
             Exit Sub
         End If
-        ' Typed values outside the limits for the current data type are rejected, not clamped.
-        ' Paste and the menu operations clamp instead.
-        If e.FormattedValue.ToString() < Form1.Value_Min(Form1.datatype) Or e.FormattedValue.ToString() > Form1.Value_Max(Form1.datatype) Then
+        ' Typed text that is no number, or a value outside the limits for the current data type,
+        ' is rejected, not clamped. Paste and the menu operations clamp instead.
+        If Not IsNumeric(e.FormattedValue) OrElse (e.FormattedValue.ToString() < Form1.Value_Min(Form1.datatype) Or e.FormattedValue.ToString() > Form1.Value_Max(Form1.datatype)) Then
             dgv.CancelEdit()
             e.Cancel = True
         Else
@@ -711,6 +711,7 @@ Public Class Form2
 
             ' The first pass already checked every field, so no exit can leave InitFlag off.
             Form1.InitFlag = False
+            Form1.adjtableSaveFlag = False
 
             cnt = 0
             For Each row In lines
@@ -777,6 +778,7 @@ Public Class Form2
                         Exit Sub
                     End If
                     Form1.InitFlag = False
+                    Form1.adjtableSaveFlag = False
                     For col As Integer = 0 To .Cells.Count - 1
                         If Single.TryParse(clipCSV(col), Globalization.NumberStyles.AllowLeadingWhite Or Globalization.NumberStyles.AllowTrailingWhite Or Globalization.NumberStyles.AllowLeadingSign Or Globalization.NumberStyles.AllowDecimalPoint Or Globalization.NumberStyles.AllowThousands Or Globalization.NumberStyles.AllowExponent, Nothing, s_tmp) = True Then
                             If s_tmp < Form1.Value_Min(Form1.datatype) Then
@@ -1018,9 +1020,10 @@ Public Class Form2
                 t_old = ptr_r
             End If
         Else
-            ' Without a connection, the saved color is put back on every tick, so no white marker
-            ' is left showing.
+            ' Without a connection, the color of the cell's value is put back on every tick, so no
+            ' white marker is left showing and an edited cell keeps its new color.
             If cell_color_flag Then
+                cell_color = Form1.igtocolor(CInt(DataGridViewUserControl1(r_old, t_old).Value), 255)
                 If DataGridViewUserControl1(r_old, t_old).Style.BackColor <> cell_color Then DataGridViewUserControl1.InvalidateCell(r_old, t_old)
                 DataGridViewUserControl1(r_old, t_old).Style.BackColor = cell_color
             Else
@@ -1083,6 +1086,7 @@ Public Class Form2
         Dim col As Integer
 
         With DataGridViewUserControl1
+            Form1.adjtableSaveFlag = False
             Form1.InitFlag = False
             For row = 0 To 28
                 For col = 0 To 20

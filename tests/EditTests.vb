@@ -51,8 +51,11 @@ Public Class EditTests
         Dim f As ElveRix.Form1 = TwoCells()
         f.ToolStripMenuItem24.PerformClick()
         AssertCells(11, 2500)
+        ' Undo after a save leaves the table unsaved.
+        f.adjtableSaveFlag = True
         f.UndoUToolStripMenuItem.PerformClick()
         AssertCells(10, 2499)
+        Assert.False(f.adjtableSaveFlag)
         f.RedoRToolStripMenuItem.PerformClick()
         AssertCells(11, 2500)
         Assert.True(f.UndoUToolStripMenuItem.Enabled)
@@ -84,7 +87,9 @@ Public Class EditTests
         HeaderClick(-1, 2)
         f.CopyCToolStripMenuItem.PerformClick()
         HeaderClick(-1, 5)
+        f.adjtableSaveFlag = True
         f.PastePToolStripMenuItem.PerformClick()
+        Assert.False(f.adjtableSaveFlag)
         For c As Integer = 0 To 28
             Assert.Equal(CSng(c * 3), CSng(Grid()(c, 5).Value))
         Next
