@@ -58,10 +58,11 @@ Public Class Form11
                 Form1.accelpumpdata(i, j) = _Readout_TimeInError
             Next
         Next
-        ' A setting read from the unit has no file behind it, so Save stays off until Save As
-        ' gives it a path.
+        ' A setting read from the unit has no file behind it, so it counts as unsaved and Save
+        ' stays off until Save As gives it a path.
         Form1.accelpumpfilename = My.Resources.readaccelpumpname
         Form1.accelpumpfullpathname = ""
+        Form1.accelpumpSaveFlag = False
         SaveButton.Enabled = False
         ' The text fields are fixed-size blocks padded with null characters, which are trimmed
         ' off.
@@ -277,6 +278,7 @@ Public Class Form11
         fs = FreeFile()
         FileOpen(fs, filenames, OpenMode.Input)
 
+        Try
         While Not (EOF(fs))
             filestring = LineInput(fs)                               '読み込み時に""を抜く
             ' Quotes are removed before splitting. For example, "NewDate","yyyy/MM/dd HH:mm:ss"
@@ -346,12 +348,16 @@ Public Class Form11
                                 End If
                             Next
                         Else
-                            messagestring = "MAP No" & i & " " & values(0) & " Data Error"
+                            messagestring = "MAP No" & v & " " & values(0) & " Data Error"
                             openFlag = False
                         End If
                 End Select
             End If
         End While
+        Catch ex As Exception
+            ' A line that cannot be read, e.g. a date with no time part, fails the load.
+            openFlag = False
+        End Try
 
         If openFlag = False Then
             MessageBox.Show("Read Data Error" & vbLf & messagestring)

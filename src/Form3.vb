@@ -115,9 +115,11 @@ Public Class Form3
             If Form1.commOK Then
                 Dim pArc1 As New Pen(Color.White, d / 2 * 4 / 100)
                 g.DrawArc(pArc1, xsc, ysc, wsc, hsc, ang, 1)
+                pArc1.Dispose()
             Else
                 Dim pArc1 As New Pen(Color.Black, d / 2 * 4 / 100)
                 g.DrawArc(pArc1, xsc, ysc, wsc, hsc, ang, 1)
+                pArc1.Dispose()
             End If
         Next
         Dim startangle As Single
@@ -151,6 +153,7 @@ Public Class Form3
                 radius1 = d / 2 * 82 / 100
             End If
             g.DrawLine(pLine, x + sinVal * radius2, y + cosVal * radius2, x + sinVal * radius1, y + cosVal * radius1)
+            pLine.Dispose()
         Next
 
         Dim sf As New StringFormat

@@ -95,6 +95,8 @@ Public Class Form4
             Exit Sub
         End If
         Form1.CommName = ComboBox1.Text
+        ' The handshake below pumps messages, so a second click must wait for it to end.
+        ConnectButton.Enabled = False
 
         Dim re As Regex = New Regex("COM\d+", RegexOptions.IgnoreCase)
         Dim m As Match = re.Match(Form1.CommName)
@@ -238,6 +240,7 @@ bye:
             MessageBox.Show(errs, "Connect Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CloseHandle(Form1.hComm)
             Form1.hComm = 0
+            ConnectButton.Enabled = True
             Exit Sub
         End If
 

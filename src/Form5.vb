@@ -114,7 +114,7 @@ Public Class Form5
         YL_3D(1) = New PointF(0 * Rstep_3D + g_vert_points * T3Dstep_3D + Xoffset_3D, y * Yrate_3D + g_vert_points * Tstep_3D + Yoffset_3D + 0 * R3Dstep_3D)
         YL_3D(2) = New PointF(g_horiz_points * Rstep_3D + g_vert_points * T3Dstep_3D + Xoffset_3D, y * Yrate_3D + g_vert_points * Tstep_3D + Yoffset_3D + g_horiz_points * R3Dstep_3D)
         YL_3D(3) = New PointF(g_horiz_points * Rstep_3D + 0 * T3Dstep_3D + Xoffset_3D, y * Yrate_3D + 0 * Tstep_3D + Yoffset_3D + g_horiz_points * R3Dstep_3D)
-        g.FillPolygon(New SolidBrush(Color.Gray), YL_3D)
+        g.FillPolygon(Brushes.Gray, YL_3D)
 
         ' Every fourth depth row is labeled, plus the last. The 28-row speed axis shows rpmtick /
         ' 10, so row 28 gives 14; the 20-row throttle axis gives 0 to 100 in steps of 20.
@@ -304,6 +304,7 @@ Public Class Form5
                     pthgrBrush.CenterColor = cCol0
 
                     g.FillPolygon(pthgrBrush, ZBoxpoints)
+                    pthgrBrush.Dispose()
                     ' The outline is drawn after the fill so cell edges stay visible.
                     g.DrawPolygon(Pens.Black, ZBoxpoints)
                 End If
@@ -380,9 +381,9 @@ Public Class Form5
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        ' Widens by 10 while the result fits the width less both margins; a 600-pixel box stops at
-        ' 520.
-        If (PictureBox5.Width - Xoffset_3D - Xoffset_3D) >= Z3DWidth + 10 Then
+        ' Widens by 10 while the result stays below the width less both margins, so columns keep a
+        ' width; a 600-pixel box stops at 510.
+        If (PictureBox5.Width - Xoffset_3D - Xoffset_3D) > Z3DWidth + 10 Then
             Z3DWidth = Z3DWidth + 10
             PictureBox5.Refresh()
         End If

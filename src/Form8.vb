@@ -88,13 +88,13 @@ Public Class Form8
         a = LimitNumericUpDown.Value
         Form1.readTemp(2) = CByte(a \ 256)
         Form1.readTemp(3) = CByte(a And 255)
-        a = Form1.SUBFULLRPM
+        a = SubFullNumericUpDown.Value
         Form1.readTemp(8) = CByte(a \ 256)
         Form1.readTemp(9) = CByte(a And 255)
-        a = Form1.SUBFULLRPMHIS
+        a = FullSubNumericUpDown.Value
         Form1.readTemp(10) = CByte(a \ 256)
         Form1.readTemp(11) = CByte(a And 255)
-        a = Form1.REVLIMITHIS
+        a = NoRevLimitNumericupDown.Value
         Form1.readTemp(12) = CByte(a \ 256)
         Form1.readTemp(13) = CByte(a And 255)
         a = PitinLimitNumericUpDown.Value

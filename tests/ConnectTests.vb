@@ -15,8 +15,10 @@ Public Class ConnectTests
                 f.DisconnectToolStripMenuItem.PerformClick()
                 Assert.Equal(0, f.hComm)
                 Assert.False(f.ConnectToolStripMenuItem.Checked)
-                ' The unit freed the socket, so a new session (another socket number) gets in.
-                Assert.True(Connect("COM7"))
+                ' The unit freed the socket, so a new session (another socket number) gets in; a
+                ' second click during the handshake changes nothing.
+                Assert.True(Connect("COM7", True))
+                Assert.NotEqual(0, f.hComm)
                 Assert.Empty(Messages)
             Finally
                 f.DisconnectToolStripMenuItem.PerformClick()

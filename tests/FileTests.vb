@@ -95,6 +95,12 @@ Public Class FileTests
             Assert.True(pump.RadioButton1.Checked)
             Assert.Equal(7.0F, f.accelpumpdata(0, 9))
             Assert.Equal(99.0F, f.accelpumpdata(1, 15))
+
+            ' A date line with no time part is refused, and the file is left closed.
+            IO.File.WriteAllLines(path, IO.File.ReadAllLines(path).Select(Function(l) If(l.StartsWith("""NewDate"""), """NewDate"",""2020/01/02""", l)))
+            WithDialogs(Sub() menu.OpenButton.PerformClick(), FileDialogAnswer(path))
+            Assert.Contains(Messages, Function(m) m.Contains("Read Data Error"))
+            IO.File.Delete(path)
         Finally
             menu.Close()
         End Try

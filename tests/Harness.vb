@@ -190,10 +190,11 @@ Public Module Harness
     End Class
 
     ''' <summary>
-    ''' ECU &gt; Connect, choosing port com after a new port search; a failed attempt's message is
-    ''' answered and the connect window closed. True when the program is connected.
+    ''' ECU &gt; Connect, choosing port com after a new port search (twice: Connect is clicked again
+    ''' once the first click pumps messages); a failed attempt's message is answered and the connect
+    ''' window closed. True when the program is connected.
     ''' </summary>
-    Public Function Connect(ByVal com As String) As Boolean
+    Public Function Connect(ByVal com As String, Optional ByVal twice As Boolean = False) As Boolean
         Dim tried As Boolean = False
         WithDialogs(Sub() Main.ConnectToolStripMenuItem.PerformClick(),
                     Function(d)
@@ -206,6 +207,7 @@ Public Module Harness
                         tried = True
                         c.Button1.PerformClick()
                         c.ComboBox1.SelectedItem = c.ComboBox1.Items.Cast(Of String)().First(Function(s) s.EndsWith("(" & com & ")"))
+                        If twice Then c.BeginInvoke(New MethodInvoker(AddressOf c.ConnectButton.PerformClick))
                         c.ConnectButton.PerformClick()
                         Return True
                     End Function)

@@ -88,4 +88,18 @@ Public Class MainWindowTests
         Assert.False(f.adjtableSaveFlag)
     End Sub
 
+    <Fact>
+    Public Sub HoldingWidenStopsWhileTheGraphsColumnsKeepAWidth()
+        Dim graph As ElveRix.Form5 = Start().adjgraphform
+        graph.Width += 600 - graph.PictureBox5.Width
+        Mouse(graph.PictureBox1, "Down", MouseButtons.Left, 1, 1)
+        Dim until As Date = Date.Now.AddSeconds(2)
+        While Date.Now < until
+            Application.DoEvents()
+        End While
+        Mouse(graph.PictureBox1, "Up", MouseButtons.Left, 1, 1)
+        graph.PictureBox5.Refresh()
+        Assert.True(CSng(Field(graph, "Rstep_3D")) > 0)
+    End Sub
+
 End Class

@@ -79,11 +79,15 @@ Public Class UnitJobTests
             Assert.True(Connect("COM4"))
             Window(Of ElveRix.Form8)(f.RevLimitToolStripMenuItem, Sub(w)
                                                                      w.LimitNumericUpDown.Value = 9000
+                                                                     w.SubFullNumericUpDown.Value = 9200
+                                                                     w.NoRevLimitNumericupDown.Value = 40
                                                                      w.RevLimitRadioButtonON.Checked = True
                                                                      w.Button2.PerformClick()
                                                                  End Sub)
             Window(Of ElveRix.Form8)(f.RevLimitToolStripMenuItem, Sub(w)
                                                                      Assert.Equal(9000D, w.LimitNumericUpDown.Value)
+                                                                     Assert.Equal(9200D, w.SubFullNumericUpDown.Value)
+                                                                     Assert.Equal(40D, w.NoRevLimitNumericupDown.Value)
                                                                      Assert.True(w.RevLimitRadioButtonON.Checked)
                                                                  End Sub)
 
@@ -132,6 +136,8 @@ Public Class UnitJobTests
                 WithDialogs(Sub() menu.NewButton.PerformClick())
                 Assert.Equal(0.0F, f.accelpumpdata(1, 15))
                 WithDialogs(Sub() menu.ReadButton.PerformClick())
+                ' What was read has no file yet: it counts as unsaved.
+                Assert.False(f.accelpumpSaveFlag)
                 Assert.True(f.accelpumpSwitch)
                 Assert.Equal(7.0F, f.accelpumpdata(0, 3))
                 Assert.Equal(110.0F, f.accelpumpdata(1, 15))
