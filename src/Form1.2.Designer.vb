@@ -22,7 +22,7 @@ Partial Class Form1
     Friend WithEvents ToolStripMenuItem28 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem29 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem30 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DegreaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DecreaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem31 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem32 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem33 As System.Windows.Forms.ToolStripMenuItem

@@ -45,7 +45,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem28 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem29 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem30 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DegreaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DecreaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem31 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem32 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem33 = New System.Windows.Forms.ToolStripMenuItem()
@@ -276,7 +276,7 @@ Partial Public Class Form1
         '
         'EditEToolStripMenuItem
         '
-        Me.EditEToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoUToolStripMenuItem, Me.RedoRToolStripMenuItem, Me.ToolStripMenuItem40, Me.CopyCToolStripMenuItem, Me.PastePToolStripMenuItem, Me.ToolStripMenuItem6, Me.SetValueToolStripMenuItem, Me.IncreaseToolStripMenuItem, Me.DegreaseToolStripMenuItem, Me.MagnificationsToolStripMenuItem})
+        Me.EditEToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UndoUToolStripMenuItem, Me.RedoRToolStripMenuItem, Me.ToolStripMenuItem40, Me.CopyCToolStripMenuItem, Me.PastePToolStripMenuItem, Me.ToolStripMenuItem6, Me.SetValueToolStripMenuItem, Me.IncreaseToolStripMenuItem, Me.DecreaseToolStripMenuItem, Me.MagnificationsToolStripMenuItem})
         resources.ApplyResources(Me.EditEToolStripMenuItem, "EditEToolStripMenuItem")
         Me.EditEToolStripMenuItem.Name = "EditEToolStripMenuItem"
         '
@@ -361,11 +361,11 @@ Partial Public Class Form1
         Me.ToolStripMenuItem30.Name = "ToolStripMenuItem30"
         resources.ApplyResources(Me.ToolStripMenuItem30, "ToolStripMenuItem30")
         '
-        'DegreaseToolStripMenuItem
+        'DecreaseToolStripMenuItem
         '
-        Me.DegreaseToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem31, Me.ToolStripMenuItem32, Me.ToolStripMenuItem33, Me.ToolStripMenuItem34, Me.ToolStripMenuItem35, Me.ToolStripMenuItem36, Me.ToolStripMenuItem37, Me.ToolStripMenuItem38})
-        Me.DegreaseToolStripMenuItem.Name = "DegreaseToolStripMenuItem"
-        resources.ApplyResources(Me.DegreaseToolStripMenuItem, "DegreaseToolStripMenuItem")
+        Me.DecreaseToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem31, Me.ToolStripMenuItem32, Me.ToolStripMenuItem33, Me.ToolStripMenuItem34, Me.ToolStripMenuItem35, Me.ToolStripMenuItem36, Me.ToolStripMenuItem37, Me.ToolStripMenuItem38})
+        Me.DecreaseToolStripMenuItem.Name = "DecreaseToolStripMenuItem"
+        resources.ApplyResources(Me.DecreaseToolStripMenuItem, "DecreaseToolStripMenuItem")
         '
         'ToolStripMenuItem31
         '

@@ -87,9 +87,9 @@ Partial Public Class Form1
             Application.DoEvents()
         End If
 
-        Dim newdatathread As New Form14
-        newdatathread.ShowDialog()
-        newdatathread.Dispose()
+        Dim modelform As New Form14
+        modelform.ShowDialog()
+        modelform.Dispose()
         Me.Text = "MapMake for " & DATAMODEL
 
         NewDataInitialize()

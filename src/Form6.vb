@@ -1,7 +1,7 @@
 Public Class Form6
 
     Dim tps_graph_width As Integer = 408
-    Dim tps_graph_hight As Integer = 30
+    Dim tps_graph_height As Integer = 30
     Dim tps_low As Integer = 1200
     Dim tps_high As Integer = 3800
     ''' <summary>
@@ -47,8 +47,8 @@ Public Class Form6
 
         Dim A1 As New PointF(0, 0)
         Dim A2 As New PointF(tps_graph_width, 0)
-        Dim A3 As New PointF(tps_graph_width, tps_graph_hight)
-        Dim A4 As New PointF(0, tps_graph_hight)
+        Dim A3 As New PointF(tps_graph_width, tps_graph_height)
+        Dim A4 As New PointF(0, tps_graph_height)
         myGraphics.FillPolygon(New SolidBrush(Color.LightGray),
                                            New PointF() {A1, A2, A3, A4})
 
@@ -63,22 +63,22 @@ Public Class Form6
         c3 = (tps_graph_width - 2) * tps_high / (4095)
         Dim a41 As New PointF(1, 1)
         Dim a42 As New PointF(c2, 1)
-        Dim a43 As New PointF(c2, tps_graph_hight - 1)
-        Dim a44 As New PointF(0, tps_graph_hight - 1)
+        Dim a43 As New PointF(c2, tps_graph_height - 1)
+        Dim a44 As New PointF(0, tps_graph_height - 1)
         myGraphics.FillPolygon(New SolidBrush(Color.LightBlue),
                                            New PointF() {a41, a42, a43, a44})
         '第三區間
         Dim b1 As New PointF(c2 + 1, 1)
         Dim b2 As New PointF(c3 - 1, 1)
-        Dim b3 As New PointF(c3 - 1, tps_graph_hight - 1)
-        Dim b4 As New PointF(c2 + 1, tps_graph_hight - 1)
+        Dim b3 As New PointF(c3 - 1, tps_graph_height - 1)
+        Dim b4 As New PointF(c2 + 1, tps_graph_height - 1)
         myGraphics.FillPolygon(New SolidBrush(Color.LightGreen),
                                            New PointF() {b1, b2, b3, b4})
         '第四區間
         Dim e1 As New PointF(c3, 1)
         Dim e2 As New PointF(tps_graph_width - 1, 1)
-        Dim e3 As New PointF(tps_graph_width - 1, tps_graph_hight - 1)
-        Dim e4 As New PointF(c3, tps_graph_hight - 1)
+        Dim e3 As New PointF(tps_graph_width - 1, tps_graph_height - 1)
+        Dim e4 As New PointF(c3, tps_graph_height - 1)
         myGraphics.FillPolygon(New SolidBrush(Color.LightSalmon),
                                            New PointF() {e1, e2, e3, e4})
 
@@ -87,7 +87,7 @@ Public Class Form6
 
         c4 = (tps_graph_width - 2) * tps_data / (4095)
         ' The live bar is 10 pixels tall, centred on the middle of the graph.
-        d1 = tps_graph_hight / 2
+        d1 = tps_graph_height / 2
         Dim c1 As New PointF(1, d1 - 5)
         Dim c2x As New PointF(c4, d1 - 5)
         Dim c3x As New PointF(c4, d1 + 5)
@@ -96,8 +96,8 @@ Public Class Form6
                                           New PointF() {c1, c2x, c3x, c4x})
 
         ' Percent marks sit under the two set points, shifted left to roughly centre the text.
-        myGraphics.DrawString("0%", New Font("Calibri", 10), System.Drawing.Brushes.Black, c2 - 10, tps_graph_hight)
-        myGraphics.DrawString("100%", New Font("Calibri", 10), System.Drawing.Brushes.Black, c3 - 15, tps_graph_hight)
+        myGraphics.DrawString("0%", New Font("Calibri", 10), System.Drawing.Brushes.Black, c2 - 10, tps_graph_height)
+        myGraphics.DrawString("100%", New Font("Calibri", 10), System.Drawing.Brushes.Black, c3 - 15, tps_graph_height)
         ' Reading as a percentage of the closed-to-open span, e.g. (2000-1200)/(3800-1200)*100 =
         ' 30.8.
         Label9.Text = ((tps_data - tps_low) / (tps_high - tps_low) * 100).ToString("F1")
