@@ -116,7 +116,7 @@ Public Class Form11
         ' accelpumpsavedate.
         Form1.StringToByte(&H640, Date.Now.ToString("yyyy/MM/dd HH:mm:ss"), 32)                     '保存日時書き込み
         ' The ID block is always written as "ACCELPUMP".
-        Form1.StringToByte(&H660, "ACCELPUMP", 32)               'ID書き込み
+        Form1.StringToByte(&H660, Form1.DATATYPE_ACCELPUMP, 32)               'ID書き込み
         Form1.StringToByte(&H680, Form1.accelpumptitle, 128)                                        'タイトル書き込み
         Form1.StringToByte(&H700, Form1.accelpumpcomment, 256)                                       'コメントエリア書き込み
 
@@ -208,7 +208,7 @@ Public Class Form11
         Form1.accelpumpfullpathname = ""
         Form1.accelpumpnewdate = Date.Now.ToString("yyyy/MM/dd HH:mm:ss")
         Form1.accelpumpsavedate = ""
-        Form1.accelpumpVersion = "1.0"
+        Form1.accelpumpVersion = Form1.DATAFILEVER
         Form1.accelpumpmodel = Form1.DATAMODEL
         Form1.accelpumptitle = My.Resources.newaccelpumpname
         Form1.accelpumpcomment = ""
@@ -294,7 +294,7 @@ Public Class Form11
                 If values(0) = "Version" And values.Length = 5 Then
                     ' Only files whose header names MapMake 1.0, this program's DATAMODEL and
                     ' ACCELPUMP are accepted.
-                    If values(1) = "MapMake" And values(2) = "1.0" And values(3) = Form1.DATAMODEL And values(4) = "ACCELPUMP" Then          'MapMakeのファイルかの確認
+                    If values(1) = Form1.DATAFILENAME And values(2) = Form1.DATAFILEVER And values(3) = Form1.DATAMODEL And values(4) = Form1.DATATYPE_ACCELPUMP Then          'MapMakeのファイルかの確認
                         openFlag = True
                         Form1.accelpumpVersion = values(2)
                         Form1.accelpumpmodel = values(3)

@@ -3,8 +3,8 @@
 ''' header. Insert and delete act only on these flags, not on the grid's own cell selection.
 ''' </summary>
 Public Class Form2
-    Dim Marker_Select(0 To 28) As Boolean
-    Dim Select_Col(0 To 28) As Boolean
+    Dim Marker_Select(0 To Form1.SPDCOLUM) As Boolean
+    Dim Select_Col(0 To Form1.SPDCOLUM) As Boolean
     Dim Select_Row(0 To 20) As Boolean
 
     ''' <summary>
@@ -170,7 +170,7 @@ Public Class Form2
         ' With InitFlag False, CellValueChanged ignores the load, so filling 609 cells neither
         ' marks edits nor refreshes the graph for each one.
         Form1.InitFlag = False
-        For row As Integer = 0 To 28
+        For row As Integer = 0 To Form1.SPDCOLUM
             For col As Integer = 0 To 20
                 ' The grid indexer takes the column first, so "row" here runs over the 29 rpm
                 ' columns and "col" over the 21 throttle rows. adjtabledata uses the same order.
@@ -216,12 +216,12 @@ Public Class Form2
                     If Not Select_Row(row) Then select_row_f = False
                 Next
                 Dim select_col_f As Boolean = True
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     If Not Select_Col(col) Then select_col_f = False
                     Marker_Select(col) = False
                 Next
                 For r As Integer = 0 To 20
-                    For c As Integer = 0 To 28
+                    For c As Integer = 0 To Form1.SPDCOLUM
                         DataGridViewUserControl1(c, r).Style.SelectionBackColor = Color.Empty
                     Next c
                 Next r
@@ -234,7 +234,7 @@ Public Class Form2
                     For r As Integer = 0 To 20
                         Select_Row(r) = False
                     Next r
-                    For c As Integer = 0 To 28
+                    For c As Integer = 0 To Form1.SPDCOLUM
                         Select_Col(c) = False
                     Next c
                 Else
@@ -244,14 +244,14 @@ Public Class Form2
                     For r As Integer = 0 To 20
                         Select_Row(r) = True
                     Next r
-                    For c As Integer = 0 To 28
+                    For c As Integer = 0 To Form1.SPDCOLUM
                         Select_Col(c) = True
                     Next c
                 End If
 
             Else
 
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     Select_Col(col) = False
                 Next col
                 ' ModifierKeys must equal Shift exactly, so Shift+Ctrl falls through to a plain
@@ -307,13 +307,13 @@ Public Class Form2
                 DataGridViewUserControl1.ClearSelection()
                 'マーカーを解除
 
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     Marker_Select(col) = False
                 Next
                 ' The grid selection is rebuilt from Select_Row. Resetting SelectionBackColor
                 ' removes any per-cell selection color.
                 For row As Integer = 0 To 20
-                    For col As Integer = 0 To 28
+                    For col As Integer = 0 To Form1.SPDCOLUM
                         DataGridViewUserControl1(col, row).Style.SelectionBackColor = Color.Empty
                         DataGridViewUserControl1(col, row).Selected = Select_Row(row)
                     Next col
@@ -338,7 +338,7 @@ Public Class Form2
                     Dim select_col_end As Integer
                     select_col_start = -1
                     select_col_end = 29
-                    For col As Integer = 0 To 28
+                    For col As Integer = 0 To Form1.SPDCOLUM
                         If Select_Col(col) Then
                             If select_col_start < 0 Then
                                 select_col_start = col
@@ -366,7 +366,7 @@ Public Class Form2
 
                     If e.Button = Windows.Forms.MouseButtons.Right And Select_Col(e.ColumnIndex) Then
                     Else
-                        For col As Integer = 0 To 28
+                        For col As Integer = 0 To Form1.SPDCOLUM
                             Select_Col(col) = False
                         Next col
                         Select_Col(e.ColumnIndex) = True
@@ -376,10 +376,10 @@ Public Class Form2
                 DataGridViewUserControl1.CurrentCell = Nothing
                 DataGridViewUserControl1.ClearSelection()
                 'マーカーを解除
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     Marker_Select(col) = False
                 Next
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     For row As Integer = 0 To 20
                         DataGridViewUserControl1(col, row).Style.SelectionBackColor = Color.Empty
                         DataGridViewUserControl1(col, row).Selected = Select_Col(col)
@@ -397,7 +397,7 @@ Public Class Form2
                 Next row
                 ' A click inside the grid drops the header flags, so Insert and Delete act on
                 ' nothing until a header is clicked again.
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     Select_Col(col) = False
                 Next col
                 If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -564,7 +564,7 @@ Public Class Form2
         Dim select_line(0 To 20) As Boolean
         Dim line_count As Integer = 0
 
-        Dim select_col_f(0 To 28) As Boolean
+        Dim select_col_f(0 To Form1.SPDCOLUM) As Boolean
         Dim select_col_cnt As Integer = 0
 
         s_tmp = CSng(0)
@@ -619,7 +619,7 @@ Public Class Form2
             r_s = -1
             c_s = 0
             For x As Integer = 0 To 20
-                For w As Integer = 0 To 28
+                For w As Integer = 0 To Form1.SPDCOLUM
 
                     If dgv.Item(w, x).Selected = True Then
                         r_s = w
@@ -670,7 +670,7 @@ Public Class Form2
                 For c = 0 To 20
                     Dim cnt_r As Integer = 0
 
-                    For r = 0 To 28
+                    For r = 0 To Form1.SPDCOLUM
                         If dgv.Item(r, c).Selected = True Then
                             cnt_r = cnt_r + 1
                         End If
@@ -688,7 +688,7 @@ Public Class Form2
                 End If
             ElseIf max = 21 And a = 1 Then    '（指定列全部）
                 '（指定列全部）
-                For c = 0 To 28
+                For c = 0 To Form1.SPDCOLUM
                     Dim cnt_r As Integer = 0
                     For r = 0 To 20
                         If dgv.Item(c, r).Selected = True Then
@@ -736,7 +736,7 @@ Public Class Form2
                                     End If
                                 Next y
                             ElseIf select_col_cnt > 0 Then
-                                For i_x As Integer = 0 To 28
+                                For i_x As Integer = 0 To Form1.SPDCOLUM
                                     If select_col_f(i_x) = True Then
                                         ' cnt is the line number, so the first line lands in the
                                         ' 100% row.
@@ -747,7 +747,7 @@ Public Class Form2
                             Else
                                 ' Fields that fall past column 28 or row 20 are dropped. A 2×2
                                 ' block anchored at the bottom-right cell writes one value.
-                                If r_s + a <= 28 And c_s + cnt <= 20 Then
+                                If r_s + a <= Form1.SPDCOLUM And c_s + cnt <= 20 Then
                                     dgv.Item(r_s + a, c_s + cnt).Value = s_tmp
                                     dgv.Item(r_s + a, c_s + cnt).Style.BackColor = Form1.igtocolor(CInt(s_tmp), 255)
                                 End If
@@ -995,7 +995,7 @@ Public Class Form2
             ' nowtps of 1000 maps to row 0 (100%) and 0 to row 20 (0%). 480 gives row 10 and 479
             ' gives row 11.
             ptr_r = 20 - (Form1.nowtps + 20) \ 50
-            If ptr_c > 28 Then ptr_c = 28
+            If ptr_c > Form1.SPDCOLUM Then ptr_c = Form1.SPDCOLUM
             If ptr_c < 0 Then ptr_c = 0
             If ptr_r > 20 Then ptr_r = 20
             If ptr_r < 0 Then ptr_r = 0
@@ -1049,7 +1049,7 @@ Public Class Form2
         Dim col As Integer
 
         With DataGridViewUserControl1
-            For row = 0 To 28
+            For row = 0 To Form1.SPDCOLUM
                 For col = 0 To 20
                     Form1.adjtableundo(Form1.adjUndoHistory)(row, col) = CSng(.Item(row, col).Value)
                 Next col
@@ -1058,7 +1058,7 @@ Public Class Form2
         ' At slot 9 the new snapshot stays in slot 9, and slots 1 to 9 move down one, so slot 8
         ' also holds it and slot 0's table is lost.
         If (Form1.adjUndoHistory + 1) > 9 Then
-            For row = 0 To 28
+            For row = 0 To Form1.SPDCOLUM
                 For col = 0 To 20
                     ' i runs upward so each slot is read before it is overwritten.
                     For i As Integer = 0 To 8
@@ -1088,7 +1088,7 @@ Public Class Form2
         With DataGridViewUserControl1
             Form1.adjtableSaveFlag = False
             Form1.InitFlag = False
-            For row = 0 To 28
+            For row = 0 To Form1.SPDCOLUM
                 For col = 0 To 20
                     Form1.adjtableundo(Form1.adjUndoHistory)(row, col) = CSng(.Item(row, col).Value)
                 Next col
@@ -1096,7 +1096,7 @@ Public Class Form2
 
             Form1.adjUndoHistory -= 1
 
-            For row = 0 To 28
+            For row = 0 To Form1.SPDCOLUM
                 For col = 0 To 20
                     .Item(row, col).Value = Form1.adjtableundo(Form1.adjUndoHistory)(row, col)
                     .Item(row, col).Style.BackColor = Form1.igtocolor(CInt(.Item(row, col).Value), 255)
@@ -1135,7 +1135,7 @@ Public Class Form2
             Form1.adjtableSaveFlag = False
             Form1.InitFlag = False
             Form1.adjUndoHistory += 1
-            For row = 0 To 28
+            For row = 0 To Form1.SPDCOLUM
                 For col = 0 To 20
                     .Item(row, col).Value = Form1.adjtableundo(Form1.adjUndoHistory)(row, col)
                     .Item(row, col).Style.BackColor = Form1.igtocolor(CInt(.Item(row, col).Value), 255)
@@ -1187,12 +1187,12 @@ Public Class Form2
                 ' Copies run from the bottom up, so each row is read before it is overwritten.
                 For m = 20 To i + 1 Step -1
 
-                    For col As Integer = 0 To 28
+                    For col As Integer = 0 To Form1.SPDCOLUM
                         dgv.Item(col, m).Value = dgv.Item(col, m - 1).Value
                         dgv.Item(col, m).Style.BackColor = Form1.igtocolor(CInt(dgv.Item(col, m).Value), 255)
                     Next col
                 Next m
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     dgv.Item(col, i).Value = 0
                     dgv.Item(col, i).Style.BackColor = Form1.igtocolor(CInt(dgv.Item(col, i).Value), 255)
                 Next col
@@ -1207,7 +1207,7 @@ Public Class Form2
         For i = 0 To 20
             Select_Row(i) = False
         Next i
-        For i = 0 To 28
+        For i = 0 To Form1.SPDCOLUM
             Select_Col(i) = False
         Next i
         Form1.InitFlag = True
@@ -1237,7 +1237,7 @@ Public Class Form2
         While i <= 20
             If Select_Row(i) Then
                 For m = i To 19
-                    For col As Integer = 0 To 28
+                    For col As Integer = 0 To Form1.SPDCOLUM
                         dgv.Item(col, m).Value = dgv.Item(col, m + 1).Value
                         dgv.Item(col, m).Style.BackColor = Form1.igtocolor(CInt(dgv.Item(col, m).Value), 255)
                     Next col
@@ -1248,7 +1248,7 @@ Public Class Form2
                 Next m
                 ' The For loop always leaves m at 20, including when i is 20, so the bottom row is
                 ' the one cleared.
-                For col As Integer = 0 To 28
+                For col As Integer = 0 To Form1.SPDCOLUM
                     dgv.Item(col, m).Value = 0
                     dgv.Item(col, m).Style.BackColor = Form1.igtocolor(CInt(dgv.Item(col, m).Value), 255)
                 Next col
@@ -1266,7 +1266,7 @@ Public Class Form2
         For i = 0 To 20
             Select_Row(i) = False
         Next i
-        For i = 0 To 28
+        For i = 0 To Form1.SPDCOLUM
             Select_Col(i) = False
         Next i
         Form1.InitFlag = True
@@ -1290,10 +1290,10 @@ Public Class Form2
         Form1.adjtableSaveFlag = False
         saveUndoBuffer()
 
-        For i = 0 To 28
+        For i = 0 To Form1.SPDCOLUM
             If Select_Col(i) Then
                 Select_Col(i) = False
-                For m = 28 To i + 1 Step -1
+                For m = Form1.SPDCOLUM To i + 1 Step -1
                     For row As Integer = 0 To 20
                         dgv.Item(m, row).Value = dgv.Item(m - 1, row).Value
                         dgv.Item(m, row).Style.BackColor = Form1.igtocolor(CInt(dgv.Item(m, row).Value), 255)
@@ -1313,7 +1313,7 @@ Public Class Form2
         For i = 0 To 20
             Select_Row(i) = False
         Next i
-        For i = 0 To 28
+        For i = 0 To Form1.SPDCOLUM
             Select_Col(i) = False
         Next i
         Form1.InitFlag = True
@@ -1335,7 +1335,7 @@ Public Class Form2
         saveUndoBuffer()
 
         i = 0
-        While i <= 28
+        While i <= Form1.SPDCOLUM
             If Select_Col(i) Then
                 For m = i To 27
                     For row As Integer = 0 To 20
@@ -1360,7 +1360,7 @@ Public Class Form2
         For i = 0 To 20
             Select_Row(i) = False
         Next i
-        For i = 0 To 28
+        For i = 0 To Form1.SPDCOLUM
             Select_Col(i) = False
         Next i
         Form1.InitFlag = True
@@ -1394,7 +1394,7 @@ Public Class Form2
             For i = 0 To 20
                 Me.DataGridViewUserControl1.Rows(i).Height = CInt(h)
             Next i
-            For i = 0 To 28
+            For i = 0 To Form1.SPDCOLUM
                 Me.DataGridViewUserControl1.Columns(i).Width = CInt(w)
             Next i
         End If
