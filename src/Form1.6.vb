@@ -202,7 +202,7 @@ Partial Public Class Form1
         Dim ret() As Byte = New Byte(max) {}
         Dim i As Double
         For i = 0 To (max - 1) / 2
-            If readTemp(CInt(startaddress + i * 2 + 1)) = CByte(&HFF) And readTemp(CInt(startaddress + i * 2)) = CByte(&HFF) Then
+            If readTemp(CInt(startaddress + i * 2 + 1)) = &HFF And readTemp(CInt(startaddress + i * 2)) = &HFF Then
                 ret(CInt(i * 2)) = CByte(Asc(" "))
                 ret(CInt(i * 2 + 1)) = CByte(Asc(" "))
             Else
@@ -232,7 +232,7 @@ Partial Public Class Form1
         Array.Clear(readTemp, startaddress, max)
         For i = 0 To (len - 1) / 2
             If (i * 2 + 1) >= len Then
-                readTemp(CInt(startaddress + i * 2)) = CByte(0)
+                readTemp(CInt(startaddress + i * 2)) = 0
             Else
                 readTemp(CInt(startaddress + i * 2)) = buffer2(CInt(i * 2 + 1))
             End If

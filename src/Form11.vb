@@ -254,7 +254,7 @@ Public Class Form11
         Dim _readaccelpumpdata(2, 16) As Single
         Dim readvalue As Single
         Dim _readSwitch As Integer
-        Dim i, j As Integer
+        Dim j As Integer
         Dim messagestring As String
         Dim readversion, readmodel, readdatatype, readnewdate, readsavedate, readtitle, readcomment As String
         Dim openFlag As Boolean = False

@@ -52,7 +52,7 @@ Public Class Form14
 
         ' Items are added in row order, so SelectedIndex is the row index. The first row ends up
         ' selected.
-        For i As Object = 0 To MODEL_DATA.getlength(0) - 1
+        For i As Integer = 0 To MODEL_DATA.getlength(0) - 1
             ComboBox1.Items.Add(MODEL_DATA(i, 0) & " " & MODEL_DATA(i, 1))
             ComboBox1.SelectedIndex = 0
         Next

@@ -567,7 +567,7 @@ Public Class Form2
         Dim select_col_f(0 To Form1.SPDCOLUM) As Boolean
         Dim select_col_cnt As Integer = 0
 
-        s_tmp = CSng(0)
+        s_tmp = 0
 
         dgv = DataGridViewUserControl1
         Dim clipstr As String
@@ -789,7 +789,7 @@ Public Class Form2
                                 s_tmp = CSng(Form1.Value_Max(Form1.datatype))
                             End If
                         Else
-                            s_tmp = CSng(0)
+                            s_tmp = 0
                         End If
 
                         .Cells(col).Value = s_tmp

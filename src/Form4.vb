@@ -38,10 +38,8 @@ Public Class Form4
                 ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1
             Else
                 Dim ss As Integer = 0
-                Dim SelectedCOM As String
                 For Each s As String In ComboBox1.Items
-                    SelectedCOM = CType(s, String)
-                    If SelectedCOM = Form1.CommName Then
+                    If s = Form1.CommName Then
                         ComboBox1.SelectedIndex = ss
                         Exit For
                     End If
@@ -71,7 +69,7 @@ Public Class Form4
                 Mnum = Mstr.IndexOf("(COM")
                 If Mnum > 1 Then
                     ' COMポート
-                    Form1.PortsTable.Add(CType(Mobj.GetPropertyValue("Caption"), String), CType(Mobj.GetPropertyValue("DeviceID"), String))
+                    Form1.PortsTable.Add(Mstr, CType(Mobj.GetPropertyValue("DeviceID"), String))
                 End If
             End If
         Next

@@ -36,7 +36,7 @@ Public Class Form6
         If (data_temp >= 4095) Then data_temp = 4095
         tps_high = data_temp
         ' Poll the live reading every 200 ms.
-        Timer5.Enabled = 1
+        Timer5.Enabled = True
 
         PictureBox1.Refresh()
 
