@@ -11,7 +11,7 @@ Partial Public Class Form1
         '既にそれがチェックされていたら何もしない
         If MAP2ToolStripMenuItem.Checked = True Then Exit Sub
 
-        ' Prompts only when the adjacency-table form exists and has unsaved edits. Cancel leaves
+        ' Prompts only when the adjustment-table form exists and has unsaved edits. Cancel leaves
         ' the current format untouched.
         If adjtableform IsNot Nothing And adjtableSaveFlag = False Then
             If MessageBox.Show(My.Resources.nosaveopen_message, My.Resources.messagebox_warning, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then

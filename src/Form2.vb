@@ -123,7 +123,7 @@ Public Class Form2
         dgvGrid.AllowUserToDeleteRows = False
 
         dgvGrid.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        dgvGrid.RowHeadersWidth = 72 + 0
+        dgvGrid.RowHeadersWidth = 72
         dgvGrid.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
         dgvGrid.TopLeftHeaderCell.Value = "TPS/rpm"
@@ -141,8 +141,7 @@ Public Class Form2
         dgvGrid.RowCount = 21
 
         For Each dgvCol As DataGridViewColumn In dgvGrid.Columns
-            Dim i As Integer = 0
-            i = dgvCol.Index
+            Dim i As Integer = dgvCol.Index
             dgvCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             dgvCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
             'ヘッダーセルのソート表示を消す
@@ -170,14 +169,13 @@ Public Class Form2
         ' With InitFlag False, CellValueChanged ignores the load, so filling 609 cells neither
         ' marks edits nor refreshes the graph for each one.
         Form1.InitFlag = False
-        For row As Integer = 0 To Form1.SPDCOLUM
-            For col As Integer = 0 To 20
-                ' The grid indexer takes the column first, so "row" here runs over the 29 rpm
-                ' columns and "col" over the 21 throttle rows. adjtabledata uses the same order.
-                dgvGrid(row, col).Value = Form1.adjtabledata(row, col)
-                dgvGrid(row, col).Style.BackColor = Form1.igtocolor(CInt(dgvGrid(row, col).Value), 255)
-            Next col
-        Next row
+        For col As Integer = 0 To Form1.SPDCOLUM
+            For row As Integer = 0 To 20
+                ' The grid indexer and adjtabledata both take the column first.
+                dgvGrid(col, row).Value = Form1.adjtabledata(col, row)
+                dgvGrid(col, row).Style.BackColor = Form1.igtocolor(CInt(dgvGrid(col, row).Value), 255)
+            Next row
+        Next col
         Form1.adjtableSaveFlag = False
         Form1.PropertyPToolStripMenuItem.Enabled = True
         ' Save needs an existing file path; without one, only Save As is offered.
@@ -1049,23 +1047,23 @@ Public Class Form2
         Dim col As Integer
 
         With DataGridViewUserControl1
-            For row = 0 To Form1.SPDCOLUM
-                For col = 0 To 20
-                    Form1.adjtableundo(Form1.adjUndoHistory)(row, col) = CSng(.Item(row, col).Value)
-                Next col
-            Next row
+            For col = 0 To Form1.SPDCOLUM
+                For row = 0 To 20
+                    Form1.adjtableundo(Form1.adjUndoHistory)(col, row) = CSng(.Item(col, row).Value)
+                Next row
+            Next col
         End With
         ' At slot 9 the new snapshot stays in slot 9, and slots 1 to 9 move down one, so slot 8
         ' also holds it and slot 0's table is lost.
         If (Form1.adjUndoHistory + 1) > 9 Then
-            For row = 0 To Form1.SPDCOLUM
-                For col = 0 To 20
+            For col = 0 To Form1.SPDCOLUM
+                For row = 0 To 20
                     ' i runs upward so each slot is read before it is overwritten.
                     For i As Integer = 0 To 8
-                        Form1.adjtableundo(i)(row, col) = Form1.adjtableundo(i + 1)(row, col)
+                        Form1.adjtableundo(i)(col, row) = Form1.adjtableundo(i + 1)(col, row)
                     Next i
-                Next col
-            Next row
+                Next row
+            Next col
         Else
             ' adjRedoHistory marks the newest slot Redo may return to.
             Form1.adjRedoHistory = Form1.adjUndoHistory
@@ -1088,20 +1086,20 @@ Public Class Form2
         With DataGridViewUserControl1
             Form1.adjtableSaveFlag = False
             Form1.InitFlag = False
-            For row = 0 To Form1.SPDCOLUM
-                For col = 0 To 20
-                    Form1.adjtableundo(Form1.adjUndoHistory)(row, col) = CSng(.Item(row, col).Value)
-                Next col
-            Next row
+            For col = 0 To Form1.SPDCOLUM
+                For row = 0 To 20
+                    Form1.adjtableundo(Form1.adjUndoHistory)(col, row) = CSng(.Item(col, row).Value)
+                Next row
+            Next col
 
             Form1.adjUndoHistory -= 1
 
-            For row = 0 To Form1.SPDCOLUM
-                For col = 0 To 20
-                    .Item(row, col).Value = Form1.adjtableundo(Form1.adjUndoHistory)(row, col)
-                    .Item(row, col).Style.BackColor = Form1.igtocolor(CInt(.Item(row, col).Value), 255)
-                Next col
-            Next row
+            For col = 0 To Form1.SPDCOLUM
+                For row = 0 To 20
+                    .Item(col, row).Value = Form1.adjtableundo(Form1.adjUndoHistory)(col, row)
+                    .Item(col, row).Style.BackColor = Form1.igtocolor(CInt(.Item(col, row).Value), 255)
+                Next row
+            Next col
 
             Form1.InitFlag = True
             If Form1.GraphToolStripMenuItem.Checked Then
@@ -1135,12 +1133,12 @@ Public Class Form2
             Form1.adjtableSaveFlag = False
             Form1.InitFlag = False
             Form1.adjUndoHistory += 1
-            For row = 0 To Form1.SPDCOLUM
-                For col = 0 To 20
-                    .Item(row, col).Value = Form1.adjtableundo(Form1.adjUndoHistory)(row, col)
-                    .Item(row, col).Style.BackColor = Form1.igtocolor(CInt(.Item(row, col).Value), 255)
-                Next col
-            Next row
+            For col = 0 To Form1.SPDCOLUM
+                For row = 0 To 20
+                    .Item(col, row).Value = Form1.adjtableundo(Form1.adjUndoHistory)(col, row)
+                    .Item(col, row).Style.BackColor = Form1.igtocolor(CInt(.Item(col, row).Value), 255)
+                Next row
+            Next col
 
             Form1.InitFlag = True
             If Form1.GraphToolStripMenuItem.Checked Then
